@@ -562,7 +562,8 @@ Public Class Form1
         Next
         System.Runtime.InteropServices.Marshal.Copy(rgbvalues, 0, ptr, stride)
         newbitmap.UnlockBits(newbitmapdata)
-        PictureBox1.Image = newbitmap
+        ' Mono under X paints no 24-bit image on screen, so the box shows a 32-bit copy.
+        PictureBox1.Image = New Bitmap(newbitmap)
         ' Ok path. The host buffer is resized before the three channels are handed over; the
         ' arrays passed are (fwh + 1) by (wh + 1) as created by ReDim.
         If preview <> True Then

@@ -307,7 +307,8 @@ Partial Class GradientDialog
         'GradientDialog
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        ' No font scaling: the swatches must stay square and the gradient box 128 x 256.
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(299, 338)
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.PictureBox1)

@@ -480,7 +480,8 @@ Public Class GradientDialog
         If ShowNoRender = False Then
             Runtime.InteropServices.Marshal.Copy(RGBValues, 0, scan0, stride)
             b.UnlockBits(bmd)
-            PictureBox1.Image = b
+            ' Mono under X paints no 24-bit image on screen, so the box shows a 32-bit copy.
+            PictureBox1.Image = New Bitmap(b)
             PictureBox1.Refresh()
         End If
         If ShowChannelsToolstripmenuitem.Checked Then

@@ -2,6 +2,8 @@ Option Explicit On
 Module Module1
 
     Public saw(256) As Byte, saw2(256) As Byte
+    ' The colour picker that Form1's and GradientDialog's colour buttons open.
+    Public ColorPickerDialog As New ColorDialog
 
     Public Sub InitTexture()
 
