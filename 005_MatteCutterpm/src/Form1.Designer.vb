@@ -703,7 +703,6 @@ Partial Class Form1
         Me.ToolStripButton1.Size = New System.Drawing.Size(108, 22)
         Me.ToolStripButton1.Text = "Gradient editor"
         Me.ToolStripButton1.ToolTipText = "Open the gradient editor."
-        Me.ToolStripButton1.Visible = False
         '
         'ToolStripSeparator2
         '
