@@ -52,7 +52,6 @@ Public Class Form1
     Private Sub MoveConfetti()
         Dim i As Integer
         Dim moved(2) As Point3d
-        Dim a, b As Point3d
 
         For i = 0 To Pieces - 1
             turn(i).x += spin(i).x : turn(i).y += spin(i).y : turn(i).z += spin(i).z
@@ -65,9 +64,7 @@ Public Class Form1
             ApplyTransformation(place(i).x, place(i).y, place(i).z, turn(i).x, turn(i).y, turn(i).z, 1, 1, 1, shape(i), moved)
             Array.Copy(moved, 0, points, i * 3, 3)
 
-            a.x = moved(1).x - moved(0).x : a.y = moved(1).y - moved(0).y : a.z = moved(1).z - moved(0).z
-            b.x = moved(2).x - moved(1).x : b.y = moved(2).y - moved(1).y : b.z = moved(2).z - moved(1).z
-            normals(i * 3) = CrossProduct(a, b)
+            normals(i * 3) = CalculateNormal(moved(0), moved(1), moved(2))
             NORMALIZE(normals(i * 3))
             normals(i * 3 + 1) = colour(i)
         Next

@@ -322,7 +322,7 @@ Module _3D_stuff
     ''' The edges run p0→p1 and p1→p2, so the winding order decides which way the normal points. The
     ''' normal is not normalized, and collinear points give zero.
     ''' </summary>
-    Private Function CalculateNormal(ByVal p0 As Point3d, ByVal p1 As Point3d, ByVal p2 As Point3d) As Point3d
+    Function CalculateNormal(ByVal p0 As Point3d, ByVal p1 As Point3d, ByVal p2 As Point3d) As Point3d
         Dim tempVa, tempVb As Point3d
 
         ' Calculate A and B vectors
