@@ -60,7 +60,7 @@ Public Class MatteCutterTests
     Private Shared Sub WriteGrd(ByVal filename As String, ByVal seed As Integer)
         Dim bytes(8191) As Byte
         For i As Integer = 0 To 8191
-            bytes(i) = CByte((i * 7 + seed) Mod 256)
+            bytes(i) = CByte((i * 7 + (i \ 1024) * 40 + seed) Mod 256)       ' each gradient differs
         Next
         File.WriteAllBytes(filename, bytes)
     End Sub
@@ -179,10 +179,17 @@ Public Class MatteCutterTests
         Assert.Equal(Color.FromArgb(0, 0, 230), Pixel(form, 9, 45))         ' the host's blue ramp
 
         ' eight blocks of 1024 bytes: red, green, blue 256 bytes each
-        form.LoadGradient("a.grd")
-        Dim gradient As Byte(,) = host.Dog_GetGradient(2)
-        Assert.Equal(CByte((256 + 10 + 2048) * 7 Mod 256), gradient(10, 1))
-        Assert.Equal(CByte((512 + 255 + 2048) * 7 Mod 256), gradient(255, 2))
+        Dim item As ToolStripItem = form.ToolStripDropDownButton1.DropDownItems.Cast(Of ToolStripItem)().First(Function(x) x.Text = "a.grd")
+        CallPrivate(form, "toolStripDropDownItem_DropDownItemClicked", form.ToolStripDropDownButton1, New ToolStripItemClickedEventArgs(item))
+        Dim bytes As Byte() = File.ReadAllBytes(Path.Combine(folder, "a.grd"))
+        For j As Integer = 0 To 7
+            Dim gradient As Byte(,) = host.Dog_GetGradient(j)
+            For k As Integer = 0 To 255
+                For c As Integer = 0 To 2
+                    Assert.Equal(bytes(j * 1024 + c * 256 + k), gradient(k, c))
+                Next
+            Next
+        Next
 
         form.NumericUpDown4.Value = -1                                     ' wraps to the last file
         Dim last As String = form.ToolStripDropDownButton1.DropDownItems(1).Text

@@ -150,9 +150,10 @@ Public Class HostEditor
         Return gradients(index)
     End Function
 
+    ' The host takes the values over into its own memory, so the caller may reuse its array.
     Public Sub dog_SetGradient(ByVal gradient As Object, ByVal index As Integer)
         Dog_GetGradient(index)
-        gradients(index) = gradient
+        gradients(index) = CType(gradient, Array).Clone()
     End Sub
 
     Public Function Dog_GetGradientIndex() As Integer
