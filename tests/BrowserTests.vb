@@ -77,8 +77,9 @@ Public Class BrowserTests
         Next
     End Sub
 
-    ' Answers the next message box the code shows with the button of that text.
-    Private Shared Sub Answer(ByVal button As String)
+    ' Answers the next message box the code shows with the button of that text; the timer stops
+    ' once it has.
+    Private Shared Function Answer(ByVal button As String) As Timer
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each open As Form In Application.OpenForms
@@ -92,7 +93,8 @@ Public Class BrowserTests
                                    Next
                                End Sub
         timer.Start()
-    End Sub
+        Return timer
+    End Function
 
     <Fact>
     Sub ListsFoldersThenImagesInTheirGroupsWithThumbnails()
@@ -138,12 +140,15 @@ Public Class BrowserTests
         Assert.True(form.ListView1.Items.Cast(Of ListViewItem).All(Function(v) form.ListView1.Groups.IndexOf(v.Group) = 8))
         form.ToolStripButton2.PerformClick()                               ' no way up from Computer
         Assert.Equal("Computer", form.ToolStripTextBox2.Text)
-        ' a volume without a drive letter can't be changed to: the code says so and stays
-        form.ListView1.Items(0).Selected = True
-        Answer("OK")
+        ' the volume "/" has no drive letter; double-clicking it lists its root with no message
+        form.ListView1.Items.Cast(Of ListViewItem).First(Function(v) v.Text.EndsWith("(/)")).Selected = True
+        Dim message As Timer = Answer("OK")
         CallPrivate(form, "ListView1_MouseDoubleClick", form.ListView1, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
-        Assert.Equal(pics, CurDir())
-        Assert.Equal(pics, form.ToolStripTextBox2.Text)
+        Assert.True(message.Enabled)
+        message.Stop()
+        Assert.Equal("/", CurDir())
+        Assert.Equal("/", form.ToolStripTextBox2.Text)
+        Assert.NotNull(Item(form, "usr"))
     End Sub
 
     <Fact>
