@@ -67,7 +67,7 @@ Public Class ConfettiTests
     Sub ZSortPutsTheFarthestTriangleFirstWithItsNormals()
         Dim points() As Point3d = {P(0, 0, 1), P(1, 0, 1), P(0, 1, 1), P(0, 0, 50), P(1, 0, 50), P(0, 1, 50)}
         Dim normals() As Point3d = {P(1, 0, 0), P(0, 0, 0), P(0, 0, 0), P(0, 1, 0), P(0, 0, 0), P(0, 0, 0)}
-        ZSort(P(0, 0, 0), points, normals, points.Length - 3)
+        ZSort(P(0, 0, 0), points, normals, points.Length)
         Assert.Equal(50, points(0).z)
         Assert.Equal(1, points(3).z)
         Assert.Equal(P(0, 1, 0), normals(0))

@@ -68,8 +68,7 @@ Public Class Form1
             NORMALIZE(normals(i * 3))
             normals(i * 3 + 1) = colour(i)
         Next
-        ' count stops one triangle short of the end: ZSort compares each triangle with the next
-        ZSort(viewer, points, normals, points.Length - 3)
+        ZSort(viewer, points, normals, points.Length)
     End Sub
 
     Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint

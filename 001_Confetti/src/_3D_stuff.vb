@@ -31,7 +31,7 @@ Module _3D_stuff
         ' vertex distance, farthest first. count is a number of points, and count \ 3 passes are
         ' made.
         For i = 0 To (count \ 3) - 1
-            For j = 0 To count - 1 Step 3
+            For j = 0 To count - 4 Step 3
                 d1 = Distance_3d(points(j).x, points(j).y, points(j).z, x, y, z)
                 d1 = d1 + Distance_3d(points(j + 1).x, points(j + 1).y, points(j + 1).z, x, y, z)
                 d1 = d1 + Distance_3d(points(j + 2).x, points(j + 2).y, points(j + 2).z, x, y, z)
