@@ -40,15 +40,14 @@ Public Class BrowserTests
         End Using
     End Sub
 
-    ' An uncompressed true-colour Targa (type 2) of w x h: the first stored row is red, the rest
-    ' blue; yorg 0 means the rows are stored bottom-up.
-    Private Shared Function Targa(ByVal w As Integer, ByVal h As Integer, ByVal bits As Byte, ByVal yorg As Short) As Byte()
-        Dim bytes As New List(Of Byte)({0, 0, 2, 0, 0, 0, 0, 0, 0, 0})
-        bytes.AddRange(BitConverter.GetBytes(yorg))
+    ' An uncompressed true-colour Targa (type 2) of w x h, origin 0, 0: the first stored row is
+    ' red, the rest blue; descriptor &H20 means the rows are stored top-down.
+    Private Shared Function Targa(ByVal w As Integer, ByVal h As Integer, ByVal bits As Byte, ByVal descriptor As Byte) As Byte()
+        Dim bytes As New List(Of Byte)({0, 0, 2, 0, 0, 0, 0, 0, 0, 0, 0, 0})
         bytes.AddRange(BitConverter.GetBytes(CShort(w)))
         bytes.AddRange(BitConverter.GetBytes(CShort(h)))
         bytes.Add(bits)
-        bytes.Add(0)
+        bytes.Add(descriptor)
         For y As Integer = 0 To h - 1
             For x As Integer = 0 To w - 1
                 bytes.AddRange(If(y = 0, {CByte(0), CByte(0), CByte(255)}, {CByte(255), CByte(0), CByte(0)}))
@@ -98,12 +97,14 @@ Public Class BrowserTests
 
     <Fact>
     Sub ListsFoldersThenImagesInTheirGroupsWithThumbnails()
+        Directory.CreateDirectory("locked")
+        File.SetAttributes("locked", FileAttributes.Directory Or FileAttributes.ReadOnly)
         Dim form As VisualBrowser = OpenBrowser()
         Dim names As New List(Of String)
         For Each entry As ListViewItem In form.ListView1.Items
             names.Add(entry.Text & ":" & form.ListView1.Groups.IndexOf(entry.Group))
         Next
-        Assert.Equal({"sub:0", "a.jpg:3", "b.png:5", "c.bmp:1", "d.gif:2", "e.tif:6", "f.tga:7"}, _
+        Assert.Equal({"sub:0", "a.jpg:3", "b.png:5", "c.bmp:1", "d.gif:2", "e.tif:6", "f.tga:7", "locked:0"}, _
                      names.OrderBy(Function(n) If(n.StartsWith("sub"), "", n)).ToArray())
         Assert.Equal(form.ListView1.Items.Count, form.ImageList1.Images.Count)
         ' a.jpg's thumb is fitted into 80 x 80 with grey bars: 80 x 53 of orange
@@ -213,7 +214,9 @@ Public Class BrowserTests
         SelectOnly(form, "a.jpg")
         Assert.Equal("Width 120" & vbCrLf & "Height 80" & vbCrLf & "Pixel format Format24bppRgb", form.Label4.Text)
         Assert.Equal(New Size(120, 80), form.PictureBox2.Image.Size)
+        Dim first As Image = form.PictureBox2.Image
         SelectOnly(form, "f.tga")
+        Assert.Throws(Of ArgumentException)(Function() first.Width)           ' the last preview is released
         Assert.StartsWith("Width 2" & vbCrLf & "Height 2", form.Label4.Text)
     End Sub
 
@@ -221,7 +224,7 @@ Public Class BrowserTests
     Sub TargaRowsFollowTheOriginAndBothDepthsRead()
         For Each bits As Byte In {24, 32}
             File.WriteAllBytes("bottomup.tga", Targa(2, 3, bits, 0))
-            File.WriteAllBytes("topdown.tga", Targa(2, 3, bits, 3))
+            File.WriteAllBytes("topdown.tga", Targa(2, 3, bits, &H20))
             Using bottomUp As Bitmap = LoadTarga("bottomup.tga"), topDown As Bitmap = LoadTarga("topdown.tga")
                 Assert.Equal(New Size(2, 3), bottomUp.Size)
                 Assert.Equal(Color.Red.ToArgb(), bottomUp.GetPixel(1, 2).ToArgb())   ' first stored row at the bottom
@@ -247,7 +250,9 @@ Public Class BrowserTests
     <Fact>
     Sub RenamesOneByLabelAndSeveralWithBatchRename()
         Dim form As VisualBrowser = OpenBrowser()
-        CallPrivate(form, "ListView1_AfterLabelEdit", form.ListView1, New LabelEditEventArgs(Item(form, "c.bmp").Index, "cat.bmp"))
+        Dim edit As New LabelEditEventArgs(Item(form, "c.bmp").Index, "cat.bmp")
+        CallPrivate(form, "ListView1_AfterLabelEdit", form.ListView1, edit)
+        Assert.True(edit.CancelEdit)                                         ' the rebuilt list keeps its labels
         Assert.True(File.Exists("cat.bmp"))
         Assert.NotNull(Item(form, "cat.bmp"))
 

@@ -38,7 +38,7 @@ Public Class Delete
             iAttr = GetAttr(collection(ix).Text)
 
             ' Now rely on the Attributes to annotate
-            If (iAttr = FileAttribute.Directory) Then
+            If (iAttr And FileAttribute.Directory) = FileAttribute.Directory Then
                 TreeView1.Nodes.Add(CStr(ix), collection(ix).Text, 1)
                 TreeView1.Nodes(ix).SelectedImageIndex = 1
             Else
@@ -100,11 +100,12 @@ Public Class Delete
 
         Dim x As Integer = Panel2.Width
         Dim y As Integer = Panel2.Height
-        e.Graphics.FillRectangle(New LinearGradientBrush( _
+        Using brush As New LinearGradientBrush( _
             New Point(0, 0), _
             New Point(x, 0), _
             Color.AliceBlue, _
-            Color.CornflowerBlue), _
-            0, 0, x, y)
+            Color.CornflowerBlue)
+            e.Graphics.FillRectangle(brush, 0, 0, x, y)
+        End Using
     End Sub
 End Class

@@ -4,7 +4,7 @@ Module SaveJpg
     ' This method saves the given image to the specifed file in JPEG format.
     Sub SaveJpeg(ByVal path As String, ByVal img As Image, ByVal quality As Long)
         If quality < 0 OrElse quality > 100 Then
-            Throw New ArgumentOutOfRangeException("quality must be between 0 and 100.")
+            Throw New ArgumentOutOfRangeException("quality", "quality must be between 0 and 100.")
         End If
 
         ' Encoder parameter for image quality 

@@ -90,16 +90,13 @@ DoDefault:
 
         ' .. Something visual, but simple to understand
         g.Clear(Color.AliceBlue)
-        g.FillRectangle( _
-        New System.Drawing.Drawing2D.LinearGradientBrush( _
+        Using b As New System.Drawing.Drawing2D.LinearGradientBrush( _
         New Point(0, 0), _
         New Point(40, 60), _
         Color.AliceBlue, _
-        Color.LightGray), _
-        0, _
-        0, _
-        40, _
-        60)
+        Color.LightGray)
+            g.FillRectangle(b, 0, 0, 40, 60)
+        End Using
 
         With g
             .SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
@@ -107,8 +104,12 @@ DoDefault:
             .DrawLine(p, 10, 10, 30, 50)
             .DrawLine(p, 30, 10, 10, 50)
             .TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-            .DrawString("Targa", New Font("times new roman", 7), Brushes.Black, 4, 1)
+            Using f As New Font("times new roman", 7)
+                .DrawString("Targa", f, Brushes.Black, 4, 1)
+            End Using
+            p.Dispose()
         End With
+        g.Dispose()
 
         FileClose(thefile)
 
@@ -187,7 +188,7 @@ DoDefault:
 
         ' bytes per pixel needs to be read into source array !
 
-        If Targaheader.ImageYOrg = 0 Then
+        If (Targaheader.ImageDescriptorBits And &H20) = 0 Then
             ' use value here to avoid having to flip image
             I = TheImageHeight - 1
             J = 0
@@ -209,9 +210,16 @@ DoDefault:
             DestMemPtr = DestRowIndex * DestMemOffset
             For MyColsIndex = 0 To TheImageWidth - 1
                 ' Alpha is not needed
-                Blue = Myarray(memOffset)
-                Green = Myarray(memOffset + 1)
-                Red = Myarray(memOffset + 2)
+                If BytesPerPixel = 2 Then
+                    ' 16 bits: five each of blue, green and red, low byte first
+                    Blue = CByte((Myarray(memOffset) And &H1F) << 3)
+                    Green = CByte(((Myarray(memOffset) >> 5) Or ((Myarray(memOffset + 1) And 3) << 3)) << 3)
+                    Red = CByte((Myarray(memOffset + 1) And &H7C) << 1)
+                Else
+                    Blue = Myarray(memOffset)
+                    Green = Myarray(memOffset + 1)
+                    Red = Myarray(memOffset + 2)
+                End If
                 memOffset = memOffset + BytesPerPixel
                 DestArray(DestMemPtr) = Blue
                 DestArray(DestMemPtr + 1) = Green

@@ -86,7 +86,7 @@ Public Class VisualBrowser
 
         filename = Dir$("*", FileAttribute.Directory)
         While filename <> ""
-            If (GetAttr(filename) = FileAttribute.Directory) Then
+            If (GetAttr(filename) And FileAttribute.Directory) = FileAttribute.Directory Then
                 ImageList1.Images.Add(PictureBox1.Image)
                 ImageList2.Images.Add(Me.PictureBox1.Image)
 
@@ -124,6 +124,7 @@ Public Class VisualBrowser
 
                     End Try
                     mybitmap = New Bitmap(h, h)
+                    MyGraphicsObject.Dispose()
                     MyGraphicsObject = Graphics.FromImage(mybitmap)
                     MyGraphicsObject.SmoothingMode = SmoothingMode.AntiAlias
                     Try
@@ -187,6 +188,7 @@ Public Class VisualBrowser
             End If
             filename = Dir$()
         End While
+        MyGraphicsObject.Dispose()
         Me.Cursor = Cursors.Default
     End Sub
 
@@ -224,7 +226,7 @@ Public Class VisualBrowser
 
 
     ''' <summary>
-    ''' Image.FromFile keeps the thumb file open for as long as the returned image lives.
+    ''' Returns a copy, so the thumb file is closed again and can be overwritten.
     ''' </summary>
     Public Function LoadThumb(ByVal filename As String) As Image
         Dim destpath As String = dogwaffle.Dog_GetTempDir
@@ -241,7 +243,9 @@ Public Class VisualBrowser
         filename = filename.Replace("\", "_")
 
         thumbfile = destpath + cdir + filename 'the absolute filename
-        LoadThumb = Image.FromFile(thumbfile)
+        Using thumb As Image = Image.FromFile(thumbfile)
+            LoadThumb = New Bitmap(thumb)
+        End Using
     End Function
 
     'save a small copy of the image in the temp folder for later reuse
@@ -267,12 +271,14 @@ Public Class VisualBrowser
         thumbbitmap = New Bitmap(MyImage.Width, MyImage.Height, PixelFormat.Format16bppRgb565) ' smaller fm
         MyGraphicsObject = Graphics.FromImage(thumbbitmap)
         MyGraphicsObject.DrawImage(MyImage, 0, 0)
+        MyGraphicsObject.Dispose()
         thumbfile = destpath + cdir + filename 'the absolute filename
         Try
             ' A failed save is ignored; the thumb is simply rendered again on the next visit.
             thumbbitmap.Save(thumbfile, Imaging.ImageFormat.Bmp)
         Catch
         End Try
+        thumbbitmap.Dispose()
     End Sub
 
     'delete thumb in temp dir 
@@ -343,6 +349,8 @@ Public Class VisualBrowser
         filename = My.Computer.FileSystem.CombinePath(CurDir(), filename)
         ' A cancelled edit passes Nothing, which compares equal to "" here, so nothing is renamed.
         If Newlabel <> "" Then
+            ' The list is rebuilt from the disk, so the edit must not set the label afterwards.
+            e.CancelEdit = True
             If MyInfo.attribute = 2 Then
                 ' RenameFile takes only the new name, not a path, so the item stays in the same
                 ' folder.
@@ -628,7 +636,7 @@ ErrHandler:
         ' there jumps to ErrHandler and leaves the previous preview.
         Dim attr As FileAttribute = GetAttr(filename)
         Dim MyGraphicsObject As Graphics 'note you can only draw to a graphics object. 
-        If attr <> FileAttribute.Directory And attr <> FileAttribute.Volume Then
+        If (attr And FileAttribute.Directory) <> FileAttribute.Directory And attr <> FileAttribute.Volume Then
 
             Dim mybitmap As Bitmap = LoadFromFile(filename)
             Dim newbitmap As Bitmap
@@ -643,8 +651,10 @@ ErrHandler:
             ' the file Image.FromFile holds open.
             newbitmap = New Bitmap(mybitmap.Width, mybitmap.Height)
             MyGraphicsObject = Graphics.FromImage(newbitmap)
-            MyGraphicsObject.DrawImage(mybitmap, 0, 0)
+            MyGraphicsObject.DrawImage(mybitmap, 0, 0, mybitmap.Width, mybitmap.Height)
+            MyGraphicsObject.Dispose()
 
+            If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose()
             PictureBox2.Image = newbitmap
             mybitmap.Dispose()
         End If
@@ -757,9 +767,10 @@ ErrHandler: Exit Sub
         Dim labelHeight As Int32 = Label1.Height
         ' The gradient runs from the caption colour at the bottom up to the panel colour at the
         ' top.
-        e.Graphics.FillRectangle(New Drawing2D.LinearGradientBrush(New Point(0, labelHeight), _
-                                 New Point(0, 0), SystemColors.ActiveCaption, TableLayoutPanel1.BackColor), _
-                                 0, 0, lagelWidth, labelHeight)
+        Using brush As New Drawing2D.LinearGradientBrush(New Point(0, labelHeight), _
+                                 New Point(0, 0), SystemColors.ActiveCaption, TableLayoutPanel1.BackColor)
+            e.Graphics.FillRectangle(brush, 0, 0, lagelWidth, labelHeight)
+        End Using
         e.Graphics.DrawString(Label1.Text, Label1.Font, Brushes.Black, 0, 0)
         e.Graphics.DrawRectangle(Pens.PowderBlue, 0, 0, lagelWidth - 1, labelHeight - 1)
         ' Tag "+" means the section is collapsed and shows the plus sign; "-" is the designer's
@@ -773,9 +784,10 @@ ErrHandler: Exit Sub
     Private Sub Label2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Label2.Paint
         Dim lagelWidth As Int32 = Label2.Width
         Dim labelHeight As Int32 = Label2.Height
-        e.Graphics.FillRectangle(New Drawing2D.LinearGradientBrush(New Point(0, labelHeight), _
-                                 New Point(0, 0), SystemColors.ActiveCaption, TableLayoutPanel1.BackColor), _
-                                 0, 0, lagelWidth, labelHeight)
+        Using brush As New Drawing2D.LinearGradientBrush(New Point(0, labelHeight), _
+                                 New Point(0, 0), SystemColors.ActiveCaption, TableLayoutPanel1.BackColor)
+            e.Graphics.FillRectangle(brush, 0, 0, lagelWidth, labelHeight)
+        End Using
         e.Graphics.DrawString(Label2.Text, Label2.Font, Brushes.Black, 0, 0)
         e.Graphics.DrawRectangle(Pens.PowderBlue, 0, 0, lagelWidth - 1, labelHeight - 1)
         If Label2.Tag = "+" Then
@@ -787,9 +799,10 @@ ErrHandler: Exit Sub
     Private Sub Label3_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Label3.Paint
         Dim lagelWidth As Int32 = Label3.Width
         Dim labelHeight As Int32 = Label3.Height
-        e.Graphics.FillRectangle(New Drawing2D.LinearGradientBrush(New Point(0, labelHeight), _
-                                 New Point(0, 0), SystemColors.ActiveCaption, TableLayoutPanel1.BackColor), _
-                                 0, 0, lagelWidth, labelHeight)
+        Using brush As New Drawing2D.LinearGradientBrush(New Point(0, labelHeight), _
+                                 New Point(0, 0), SystemColors.ActiveCaption, TableLayoutPanel1.BackColor)
+            e.Graphics.FillRectangle(brush, 0, 0, lagelWidth, labelHeight)
+        End Using
         e.Graphics.DrawString(Label3.Text, Label3.Font, Brushes.Black, 0, 0)
         e.Graphics.DrawRectangle(Pens.PowderBlue, 0, 0, lagelWidth - 1, labelHeight - 1)
         If Label3.Tag = "+" Then
