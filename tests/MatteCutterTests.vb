@@ -111,6 +111,11 @@ Public Class MatteCutterTests
         Assert.Equal(Color.FromArgb(255, 255, 255), Pixel(form, 0, y))
         Assert.Equal(Color.FromArgb(0, 128, 0), Pixel(form, 18, y))
         Assert.Equal(Color.FromArgb(255, 255, 255), Pixel(form, 29, y))
+
+        form.CheckBox5.Checked = True
+        form.NumericUpDown1.Value = 0                                      ' no frame, matte 1 thinner than the strip
+        form.NumericUpDown2.Value = 1
+        Assert.Equal(Color.FromArgb(0, 0, 0), Pixel(form, 0, y))           ' the strip stops at the outer edge
     End Sub
 
     <Fact>
@@ -265,6 +270,10 @@ Public Class MatteCutterTests
         Assert.Equal({10, 80, 190, 220, 250}, Keys(dialog))
         Mouse(dialog, "PictureBox2_MouseDown", 150)                          ' no marker there
         Assert.Equal(5, Keys(dialog).Length)
+        Mouse(dialog, "PictureBox3_MouseDown", 250)                          ' the last key straight to row 0
+        Mouse(dialog, "PictureBox3_MouseMove", 0)
+        Mouse(dialog, "PictureBox3_MouseUp", 0)
+        Assert.Equal({0, 10, 80, 190, 220}, Keys(dialog))
 
         dialog.SetKeyColor(0, 0, 255, 0)
         dialog.NumericUpDown2.Value = 0                                      ' alpha of key 0

@@ -467,9 +467,9 @@ Public Class Form1
             ' This is a solid block starting h pixels before matte 2 begins. Matte 2 then covers
             ' its interior, leaving an h-wide strip. With frame 80, matte 1 80 and h = 3, the
             ' strip is columns and rows 157..159. If matte1size < h, the strip reaches outward
-            ' into the frame.
-            For y As Integer = framesize + (matte1size - h) To (wh - 1 - (framesize + (matte1size - h)))
-                For x As Integer = framesize + (matte1size - h) To (fwh - 1 - (framesize + (matte1size - h)))
+            ' into the frame, at most to its outer edge.
+            For y As Integer = Math.Max(framesize + (matte1size - h), 0) To (wh - 1 - Math.Max(framesize + (matte1size - h), 0))
+                For x As Integer = Math.Max(framesize + (matte1size - h), 0) To (fwh - 1 - Math.Max(framesize + (matte1size - h), 0))
                     MainRbuffer2(x, y) = foamcorer
                     MainGBuffer2(x, y) = foamcoreg
                     Mainbbuffer2(x, y) = foamcoreb
@@ -500,8 +500,8 @@ Public Class Form1
         If doft = True Then
             ' Same idea: after the image copy below, only an h-wide strip just outside the image
             ' stays visible.
-            For y As Integer = framesize + matte1size + (matte2size - h) To (wh - 1 - (framesize + matte1size + (matte2size - h)))
-                For x As Integer = framesize + matte1size + (matte2size - h) To (fwh - 1 - (framesize + matte1size + (matte2size - h)))
+            For y As Integer = Math.Max(framesize + matte1size + (matte2size - h), 0) To (wh - 1 - Math.Max(framesize + matte1size + (matte2size - h), 0))
+                For x As Integer = Math.Max(framesize + matte1size + (matte2size - h), 0) To (fwh - 1 - Math.Max(framesize + matte1size + (matte2size - h), 0))
                     MainRbuffer2(x, y) = foamcorer
                     MainGBuffer2(x, y) = foamcoreg
                     Mainbbuffer2(x, y) = foamcoreb
@@ -563,7 +563,9 @@ Public Class Form1
         System.Runtime.InteropServices.Marshal.Copy(rgbvalues, 0, ptr, stride)
         newbitmap.UnlockBits(newbitmapdata)
         ' Mono under X paints no 24-bit image on screen, so the box shows a 32-bit copy.
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = New Bitmap(newbitmap)
+        newbitmap.Dispose()
         ' Ok path. The host buffer is resized before the three channels are handed over; the
         ' arrays passed are (fwh + 1) by (wh + 1) as created by ReDim.
         If preview <> True Then
@@ -799,9 +801,9 @@ Public Class Form1
         ' ***************************************************************************************************************************************
         If orientation = 2 Then
             If ComboBox1.SelectedIndex = 1 Then
-                ' This runs from th-1 down to th-(framesize-1), which is framesize - 1 rows;
-                ' framesize 80 covers rows th-1..th-79. framesize 0 or 1 gives no rows.
-                For j As Integer = th - 1 To th - (framesize - 1) Step -1
+                ' This runs from th-1 down to th-framesize, which is framesize rows; framesize
+                ' 80 covers rows th-1..th-80. framesize 0 gives no rows.
+                For j As Integer = th - 1 To th - framesize Step -1
                     w = w + 1
                     c(1) = j * ofy
                     For i As Integer = w To tw - 1 - w
@@ -824,7 +826,7 @@ Public Class Form1
             If ComboBox1.SelectedIndex = 2 Then
                 ofx = 0.03 / val
                 ofy = 0.03 / val
-                For j As Integer = th - 1 To th - (framesize - 1) Step -1
+                For j As Integer = th - 1 To th - framesize Step -1
                     c(1) = j * ofy
                     w = w + 1
                     For i As Integer = w To tw - 1 - w
@@ -849,7 +851,7 @@ Public Class Form1
             If ComboBox1.SelectedIndex = 3 Then
                 ofx = 0.025 / val
                 ofy = 0.025 / val
-                For j As Integer = th - 1 To th - (framesize - 1) Step -1
+                For j As Integer = th - 1 To th - framesize Step -1
                     w = w + 1
                     For i As Integer = w To tw - 1 - w
                         v = 0
@@ -886,7 +888,7 @@ Public Class Form1
             If ComboBox1.SelectedIndex = 1 Then
                 h = 0
                 w = 0
-                For j As Integer = tw - 1 To tw - (framesize - 1) Step -1
+                For j As Integer = tw - 1 To tw - framesize Step -1
                     w = w + 1
                     ' Walks the column bottom to top. It covers the same rows w..th-1-w as the
                     ' left side.
@@ -913,7 +915,7 @@ Public Class Form1
                 ofy = 0.03 / val
                 h = 0
                 w = 0
-                For j As Integer = tw - 1 To tw - (framesize - 1) Step -1
+                For j As Integer = tw - 1 To tw - framesize Step -1
                     w = w + 1
                     For i As Integer = th - 1 - w To w Step -1
                         c(1) = i * ofy
@@ -940,7 +942,7 @@ Public Class Form1
                 ofy = 0.025 / val
                 h = 0
                 w = 0
-                For j As Integer = tw - 1 To tw - (framesize - 1) Step -1
+                For j As Integer = tw - 1 To tw - framesize Step -1
                     w = w + 1
                     For i As Integer = th - 1 - w To w Step -1
                         v = 0
@@ -1067,6 +1069,7 @@ Public Class Form1
             ' well as the image. PictureBox1.Image must already be set, which the render in Load
             ' does. The bitmap is the box's size, so e.X and e.Y map one to one.
             Dim pcolor As Color = tempbit.GetPixel(mx, my)
+            tempbit.Dispose()
             Select Case WhichSampleButton
                 Case 0
                     Button3.BackColor = pcolor

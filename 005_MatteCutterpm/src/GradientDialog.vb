@@ -481,9 +481,13 @@ Public Class GradientDialog
             Runtime.InteropServices.Marshal.Copy(RGBValues, 0, scan0, stride)
             b.UnlockBits(bmd)
             ' Mono under X paints no 24-bit image on screen, so the box shows a 32-bit copy.
+            If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
             PictureBox1.Image = New Bitmap(b)
             PictureBox1.Refresh()
+        Else
+            b.UnlockBits(bmd)
         End If
+        b.Dispose()
         If ShowChannelsToolstripmenuitem.Checked Then
             width = PictureBox4.Width
             height = PictureBox4.Height
@@ -521,6 +525,9 @@ Public Class GradientDialog
                 LastBlue = lB
                 LastAlpha = LA
             Next
+            ouGFX.Dispose()
+            ouPen.Dispose()
+            If PictureBox4.Image IsNot Nothing Then PictureBox4.Image.Dispose()
             PictureBox4.Image = ou
             PictureBox4.Refresh()
         End If
@@ -651,6 +658,12 @@ Public Class GradientDialog
             picMark.DrawLine(m_pen, 4, P + 4, 12, P - 4)
         Next
 
+        picMark.Dispose()
+        picMark2.Dispose()
+        m_pen.Dispose()
+        m_filler.Dispose()
+        If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose()
+        If PictureBox3.Image IsNot Nothing Then PictureBox3.Image.Dispose()
         PictureBox2.Image = TheMarkers
         PictureBox3.Image = TheMarkers2
 
@@ -782,7 +795,7 @@ Public Class GradientDialog
         Mykeys(WorkingKey).SortRelated = 1
         ' If the key sits on the same row as the next one, the order is already valid and the sort
         ' is skipped.
-        If WorkingKey < UBound(Mykeys) Then
+        If WorkingKey < UBound(Mykeys) - 1 Then
             If Mykeys(WorkingKey).Position = Mykeys(WorkingKey + 1).Position Then
                 Exit Sub
             End If
@@ -1412,7 +1425,7 @@ itsajunk:
         Exit Sub
 errortrap:
         On Error GoTo 0
-        FileClose(FreeFile)
+        FileClose(FN)
         MsgBox("Error writing to file.")
     End Sub
 
@@ -1441,6 +1454,8 @@ errortrap:
         If EOF(FN) Then
             MsgBox("This is an old format grd file" + vbCrLf + _
                 "that contains no gradient entries.")
+            FileClose(FN)
+            Exit Sub
         Else
             FileGetObject(FN, CurrentGradient)
             NoNumUpdate = True

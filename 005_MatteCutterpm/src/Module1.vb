@@ -75,6 +75,7 @@ Module Module1
 
         End If
         'blur 
+        Array.Copy(saw, saw2, saw.Length)
         For z = 1 To 4
             ' Stops at 254 so i - 1 and i + 1 stay in bounds; entries 0 and 255 are not averaged.
             For i = 1 To 254
@@ -83,7 +84,7 @@ Module Module1
                 Ya = saw(i + 1)
                 saw2(i) = (Yn + Yp + Ya) / 3
             Next i
-            Module1.saw = Module1.saw2
+            Array.Copy(saw2, saw, saw.Length)
         Next z
 
     End Sub
