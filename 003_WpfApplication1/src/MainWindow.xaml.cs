@@ -201,6 +201,10 @@ namespace WpfApplication1
         {
             // indicate we've stopped sliding
             isSliding = false; 
+
+            // the timer runs only while playing, so a clip that played before the drag plays on
+            if (MyTimer.IsEnabled)
+                MediaElement1.Play();
         }
 
 
@@ -283,17 +287,18 @@ namespace WpfApplication1
                 // Save document
                 string filename = dlg.FileName;
                 // FileMode.Create overwrites a file that already exists at the chosen path.
-                FileStream fs = new FileStream(filename, FileMode.Create);
+                using (FileStream fs = new FileStream(filename, FileMode.Create))
+                {
+                    // encode the image
+                    BmpBitmapEncoder encoder = new BmpBitmapEncoder();
+                    // The encoder writes only the frames in its collection, so the rendered bitmap is
+                    // added as the single frame.
+                    encoder.Frames.Add(BitmapFrame.Create(rtb));
+                    encoder.Save(fs);
 
-                // encode the image
-                BmpBitmapEncoder encoder = new BmpBitmapEncoder();
-                // The encoder writes only the frames in its collection, so the rendered bitmap is
-                // added as the single frame.
-                encoder.Frames.Add(BitmapFrame.Create(rtb));
-                encoder.Save(fs);
-
-                // close file stream
-                fs.Close();
+                    // close file stream; the using block also closes it when encoding or writing throws
+                    fs.Close();
+                }
             } // end if dialog result
         } // end image2 mouseup
 
