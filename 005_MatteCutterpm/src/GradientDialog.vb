@@ -230,48 +230,48 @@ Public Class GradientDialog
 
     Private Sub FillGradient()
 
-        Dim y As Single
-        Dim I As Single
-        Dim z As Single
+        Dim RowB As Single
+        Dim RowG As Single
+        Dim RowR As Single
         Dim FirstPosition As Integer
         Dim SecondPosition As Integer
         Dim ByteOffset As Integer
         Dim RateOf As Single
-        Dim FA As Single
-        Dim FR As Single
-        Dim FG As Single
-        Dim FB As Single
-        Dim LA As Single
+        Dim FromR As Single
+        Dim RowA As Single
+        Dim FromG As Single
+        Dim FromB As Single
+        Dim FromA As Single
 
-        Dim BA As Single
-        Dim BZ As Single
+        Dim ToA As Single
+        Dim AfterA As Single
 
-        Dim CA As Single
+        Dim BeforeA As Single
 
-        Dim lH As Single
-        Dim lS As Single
-        Dim lV As Single
-        Dim lR As Single
-        Dim lG As Single
-        Dim lB As Single
+        Dim SavedFromR As Single
+        Dim SavedFromG As Single
+        Dim SavedFromB As Single
+        Dim ToR As Single
+        Dim ToG As Single
+        Dim ToB As Single
 
-        Dim bH As Single
-        Dim bS As Single
-        Dim bV As Single
-        Dim bR As Single
-        Dim bG As Single
-        Dim bB As Single
+        Dim SavedToR As Single
+        Dim SavedToG As Single
+        Dim SavedToB As Single
+        Dim AfterR As Single
+        Dim AfterG As Single
+        Dim AfterB As Single
 
-        Dim cH As Single
-        Dim cS As Single
-        Dim cV As Single
-        Dim cR As Single
-        Dim cG As Single
-        Dim cB As Single
+        Dim SavedBeforeR As Single
+        Dim SavedBeforeG As Single
+        Dim SavedBeforeB As Single
+        Dim BeforeR As Single
+        Dim BeforeG As Single
+        Dim BeforeB As Single
 
-        Dim dH As Single
-        Dim dS As Single
-        Dim dV As Single
+        Dim SavedAfterR As Single
+        Dim SavedAfterG As Single
+        Dim SavedAfterB As Single
 
         ' A later check overrides an earlier one; with nothing checked the mode is cubic and the
         ' colour model is RGB.
@@ -305,12 +305,10 @@ Public Class GradientDialog
                            Imaging.ImageLockMode.ReadWrite, b.PixelFormat)
 
         Dim scan0 As IntPtr = bmd.Scan0
-        ' This is the total byte size of the locked bits, not one row; it serves as both the
-        ' buffer length and the copy count.
-        Dim stride As Integer = bmd.Stride * b.Height
-        Dim RGBValues((stride - 1)) As Byte
+        ' The total byte size of the locked bits serves as both the buffer length and the copy count.
+        Dim TotalBytes As Integer = bmd.Stride * b.Height
+        Dim RGBValues((TotalBytes - 1)) As Byte
 
-        Dim linepen As New Pen(Color.Blue, 1)
         ' KeyCeiling is the last real key. BaseKey -1 fills from row 0 to the first key, and the
         ' last pass fills from the last key to row 255. Clamping the indices makes both ends reuse
         ' the end key. Example: keys at 40 and 80 give the row ranges 0-40, 40-80 and 80-255.
@@ -325,31 +323,28 @@ Public Class GradientDialog
                 SecondPosition = 255
             End If
 
-            Dim FirstPossitionMin As Integer = 0
-            Dim SecondPossitionMax As Integer = 255
+            FromR = Mykeys(clamp(BaseKey, 0, KeyCeiling)).R
+            FromG = Mykeys(clamp(BaseKey, 0, KeyCeiling)).G
+            FromB = Mykeys(clamp(BaseKey, 0, KeyCeiling)).B
+            FromA = Mykeys(clamp(BaseKey, 0, KeyCeiling)).A
 
-            FA = Mykeys(clamp(BaseKey, 0, KeyCeiling)).R
-            FG = Mykeys(clamp(BaseKey, 0, KeyCeiling)).G
-            FB = Mykeys(clamp(BaseKey, 0, KeyCeiling)).B
-            LA = Mykeys(clamp(BaseKey, 0, KeyCeiling)).A
-
-            lR = Mykeys(clamp(BaseKey + 1, 0, KeyCeiling)).R
-            lG = Mykeys(clamp(BaseKey + 1, 0, KeyCeiling)).G
-            lB = Mykeys(clamp(BaseKey + 1, 0, KeyCeiling)).B
-            BA = Mykeys(clamp(BaseKey + 1, 0, KeyCeiling)).A
+            ToR = Mykeys(clamp(BaseKey + 1, 0, KeyCeiling)).R
+            ToG = Mykeys(clamp(BaseKey + 1, 0, KeyCeiling)).G
+            ToB = Mykeys(clamp(BaseKey + 1, 0, KeyCeiling)).B
+            ToA = Mykeys(clamp(BaseKey + 1, 0, KeyCeiling)).A
 
             ' Cubic also needs the keys before and after the pair. Clamping repeats the end key
             ' for the first and last segments.
             If Interpolation_Mode = 2 Then
-                cR = Mykeys(clamp(BaseKey - 1, 0, KeyCeiling)).R
-                cG = Mykeys(clamp(BaseKey - 1, 0, KeyCeiling)).G
-                cB = Mykeys(clamp(BaseKey - 1, 0, KeyCeiling)).B
-                CA = Mykeys(clamp(BaseKey - 1, 0, KeyCeiling)).A
+                BeforeR = Mykeys(clamp(BaseKey - 1, 0, KeyCeiling)).R
+                BeforeG = Mykeys(clamp(BaseKey - 1, 0, KeyCeiling)).G
+                BeforeB = Mykeys(clamp(BaseKey - 1, 0, KeyCeiling)).B
+                BeforeA = Mykeys(clamp(BaseKey - 1, 0, KeyCeiling)).A
 
-                bR = Mykeys(clamp(BaseKey + 2, 0, KeyCeiling)).R
-                bG = Mykeys(clamp(BaseKey + 2, 0, KeyCeiling)).G
-                bB = Mykeys(clamp(BaseKey + 2, 0, KeyCeiling)).B
-                BZ = Mykeys(clamp(BaseKey + 2, 0, KeyCeiling)).A
+                AfterR = Mykeys(clamp(BaseKey + 2, 0, KeyCeiling)).R
+                AfterG = Mykeys(clamp(BaseKey + 2, 0, KeyCeiling)).G
+                AfterB = Mykeys(clamp(BaseKey + 2, 0, KeyCeiling)).B
+                AfterA = Mykeys(clamp(BaseKey + 2, 0, KeyCeiling)).A
             End If
 
             ' Both ends are inclusive, so a shared row is written twice and the later segment
@@ -365,84 +360,84 @@ Public Class GradientDialog
                 ' values are therefore saved here and restored below after each row; otherwise the
                 ' next row would convert HSV values a second time.
                 If ColorModel = 1 Then
-                    lH = FA
-                    lS = FG
-                    lV = FB
-                    bH = lR
-                    bS = lG
-                    bV = lB
-                    RGB_To_HSV(FA / 255, FG / 255, FB / 255, FA, FG, FB)
-                    RGB_To_HSV(lR / 255, lG / 255, lB / 255, lR, lG, lB)
+                    SavedFromR = FromR
+                    SavedFromG = FromG
+                    SavedFromB = FromB
+                    SavedToR = ToR
+                    SavedToG = ToG
+                    SavedToB = ToB
+                    RGB_To_HSV(FromR / 255, FromG / 255, FromB / 255, FromR, FromG, FromB)
+                    RGB_To_HSV(ToR / 255, ToG / 255, ToB / 255, ToR, ToG, ToB)
                     If Interpolation_Mode = 2 Then
-                        cH = cR
-                        cS = cG
-                        cV = cB
-                        dH = bR
-                        dS = bG
-                        dV = bB
-                        RGB_To_HSV(cR / 255, cG / 255, cB / 255, cR, cG, cB)
-                        RGB_To_HSV(bR / 255, bG / 255, bB / 255, bR, bG, bB)
+                        SavedBeforeR = BeforeR
+                        SavedBeforeG = BeforeG
+                        SavedBeforeB = BeforeB
+                        SavedAfterR = AfterR
+                        SavedAfterG = AfterG
+                        SavedAfterB = AfterB
+                        RGB_To_HSV(BeforeR / 255, BeforeG / 255, BeforeB / 255, BeforeR, BeforeG, BeforeB)
+                        RGB_To_HSV(AfterR / 255, AfterG / 255, AfterB / 255, AfterR, AfterG, AfterB)
                     End If
                 End If
 
                 If Interpolation_Mode = 0 Then
-                    z = LinearInterpolate(FA, lR, RateOf)
-                    I = LinearInterpolate(FG, lG, RateOf)
-                    y = LinearInterpolate(FB, lB, RateOf)
-                    FR = LinearInterpolate(LA, BA, RateOf)
+                    RowR = LinearInterpolate(FromR, ToR, RateOf)
+                    RowG = LinearInterpolate(FromG, ToG, RateOf)
+                    RowB = LinearInterpolate(FromB, ToB, RateOf)
+                    RowA = LinearInterpolate(FromA, ToA, RateOf)
                 ElseIf Interpolation_Mode = 1 Then
-                    z = CosineInterpolate(FA, lR, RateOf)
-                    I = CosineInterpolate(FG, lG, RateOf)
-                    y = CosineInterpolate(FB, lB, RateOf)
-                    FR = CosineInterpolate(LA, BA, RateOf)
+                    RowR = CosineInterpolate(FromR, ToR, RateOf)
+                    RowG = CosineInterpolate(FromG, ToG, RateOf)
+                    RowB = CosineInterpolate(FromB, ToB, RateOf)
+                    RowA = CosineInterpolate(FromA, ToA, RateOf)
                 ElseIf Interpolation_Mode = 2 Then
-                    z = CubicInterpolate(cR, FA, lR, bR, RateOf)
-                    I = CubicInterpolate(cG, FG, lG, bG, RateOf)
-                    y = CubicInterpolate(cB, FB, lB, bB, RateOf)
-                    FR = CubicInterpolate(CA, LA, BA, BZ, RateOf)
+                    RowR = CubicInterpolate(BeforeR, FromR, ToR, AfterR, RateOf)
+                    RowG = CubicInterpolate(BeforeG, FromG, ToG, AfterG, RateOf)
+                    RowB = CubicInterpolate(BeforeB, FromB, ToB, AfterB, RateOf)
+                    RowA = CubicInterpolate(BeforeA, FromA, ToA, AfterA, RateOf)
                 End If
                 ' The results are scaled by 255 to match the 0 to 1 inputs given to RGB_To_HSV.
                 If ColorModel = 1 Then 'HSV
-                    HSV_To_RGB(z, I, y, z, I, y)
-                    z *= 255
-                    I *= 255
-                    y *= 255
+                    HSV_To_RGB(RowR, RowG, RowB, RowR, RowG, RowB)
+                    RowR *= 255
+                    RowG *= 255
+                    RowB *= 255
 
-                    FA = lH
-                    FG = lS
-                    FB = lV
-                    lR = bH
-                    lG = bS
-                    lB = bV
+                    FromR = SavedFromR
+                    FromG = SavedFromG
+                    FromB = SavedFromB
+                    ToR = SavedToR
+                    ToG = SavedToG
+                    ToB = SavedToB
                     If Interpolation_Mode = 2 Then
-                        cR = cH
-                        cG = cS
-                        cB = cV
-                        bR = dH
-                        bG = dS
-                        bB = dV
+                        BeforeR = SavedBeforeR
+                        BeforeG = SavedBeforeG
+                        BeforeB = SavedBeforeB
+                        AfterR = SavedAfterR
+                        AfterG = SavedAfterG
+                        AfterB = SavedAfterB
                     End If
                 End If
 
                 ' Cubic blending can overshoot the keys. Keys 255, 0, 0, 255 at RateOf 0.5 give
                 ' about -31.9, so every channel is clamped before CByte.
-                z = clamp(z, 0, 255)
-                I = clamp(I, 0, 255)
-                y = clamp(y, 0, 255)
-                FR = clamp(FR, 0, 255)
+                RowR = clamp(RowR, 0, 255)
+                RowG = clamp(RowG, 0, 255)
+                RowB = clamp(RowB, 0, 255)
+                RowA = clamp(RowA, 0, 255)
 
-                Dim Alpha As Single = FR / 255
+                Dim Alpha As Single = RowA / 255
                 Dim Pattern As Single
 
                 ' Rows map one to one onto zone, so PictureBox1 must be 256 high. The offset
                 ' assumes unpadded rows, which holds at width 128 (384 bytes, a multiple of 4). A
-                ' 24bpp bitmap stores blue, green, red, hence the y, I, z order.
+                ' 24bpp bitmap stores blue, green, red, hence the RowB, RowG, RowR order.
                 For X As Integer = 0 To width - 1
                     ByteOffset = X * 3 + zone * width * 3
                     ' Translucent rows are blended over a checkerboard of 29-pixel cells split
                     ' 15/14 between two greys. Example: red 255 at alpha 128 over grey 128 gives
                     ' about 192.
-                    If FR < 255 Then
+                    If RowA < 255 Then
                         If zone Mod 29 < 15 Then
                             If X Mod 29 < 15 Then
                                 Pattern = 128
@@ -457,28 +452,28 @@ Public Class GradientDialog
                             End If
                         End If
 
-                        RGBValues(ByteOffset) = CByte((y) * Alpha + Pattern * (1 - Alpha))
-                        RGBValues(ByteOffset + 1) = CByte((I) * Alpha + Pattern * (1 - Alpha))
-                        RGBValues(ByteOffset + 2) = CByte((z) * Alpha + Pattern * (1 - Alpha))
+                        RGBValues(ByteOffset) = CByte(RowB * Alpha + Pattern * (1 - Alpha))
+                        RGBValues(ByteOffset + 1) = CByte(RowG * Alpha + Pattern * (1 - Alpha))
+                        RGBValues(ByteOffset + 2) = CByte(RowR * Alpha + Pattern * (1 - Alpha))
                     Else
-                        RGBValues(ByteOffset) = CByte((y))
-                        RGBValues(ByteOffset + 1) = CByte((I))
-                        RGBValues(ByteOffset + 2) = CByte((z))
+                        RGBValues(ByteOffset) = CByte(RowB)
+                        RGBValues(ByteOffset + 1) = CByte(RowG)
+                        RGBValues(ByteOffset + 2) = CByte(RowR)
                     End If
                 Next
                 ' The host copy is taken before the checkerboard blend, in R, G, B, A order
                 ' (channels 0 to 3), and only for CurrentGradient. Other gradients keep what was
                 ' stored when they were last shown.
-                HoldsTheGradient(zone, 0, CurrentGradient) = CByte(z)
-                HoldsTheGradient(zone, 1, CurrentGradient) = CByte(I)
-                HoldsTheGradient(zone, 2, CurrentGradient) = CByte(y)
-                HoldsTheGradient(zone, 3, CurrentGradient) = CByte(FR)
+                HoldsTheGradient(zone, 0, CurrentGradient) = CByte(RowR)
+                HoldsTheGradient(zone, 1, CurrentGradient) = CByte(RowG)
+                HoldsTheGradient(zone, 2, CurrentGradient) = CByte(RowB)
+                HoldsTheGradient(zone, 3, CurrentGradient) = CByte(RowA)
             Next
         Next
         ' ShowNoRender only skips the preview bitmap. The table and the host are still updated
         ' below, which is what the loops that step through all gradients rely on.
         If ShowNoRender = False Then
-            Runtime.InteropServices.Marshal.Copy(RGBValues, 0, scan0, stride)
+            Runtime.InteropServices.Marshal.Copy(RGBValues, 0, scan0, TotalBytes)
             b.UnlockBits(bmd)
             ' Mono under X paints no 24-bit image on screen, so the box shows a 32-bit copy.
             If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
@@ -491,11 +486,11 @@ Public Class GradientDialog
         If ShowChannelsToolstripmenuitem.Checked Then
             width = PictureBox4.Width
             height = PictureBox4.Height
-            Dim ou As Bitmap = New Bitmap(width, height)
-            Dim ouPen As New Pen(Brushes.Black, 1)
-            Dim ouGFX As Graphics = Graphics.FromImage(ou)
-            ouGFX.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-            ouGFX.Clear(Color.Transparent)
+            Dim ChannelPlot As Bitmap = New Bitmap(width, height)
+            Dim ChannelPen As New Pen(Brushes.Black, 1)
+            Dim ChannelGFX As Graphics = Graphics.FromImage(ChannelPlot)
+            ChannelGFX.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+            ChannelGFX.Clear(Color.Transparent)
             Dim LastRed As Integer = 0
             Dim LastGreen As Integer = 0
             Dim LastBlue As Integer = 0
@@ -504,31 +499,31 @@ Public Class GradientDialog
             ' box. Each line joins the previous sample to this one, and the first starts from x 0
             ' at row -2.
             For Row As Integer = 0 To 255 Step 2
-                lR = HoldsTheGradient(Row, 0, CurrentGradient)
-                lG = HoldsTheGradient(Row, 1, CurrentGradient)
-                lB = HoldsTheGradient(Row, 2, CurrentGradient)
-                LA = HoldsTheGradient(Row, 3, CurrentGradient)
-                lR = lR / 2
-                lG = lG / 2
-                lB = lB / 2
-                LA = LA / 2
-                ouPen.Color = Color.FromArgb(255, 0, 0)
-                ouGFX.DrawLine(ouPen, LastRed, Row - 2, lR, Row)
-                ouPen.Color = Color.FromArgb(0, 255, 0)
-                ouGFX.DrawLine(ouPen, LastGreen, Row - 2, lG, Row)
-                ouPen.Color = Color.FromArgb(0, 0, 255)
-                ouGFX.DrawLine(ouPen, LastBlue, Row - 2, lB, Row)
-                ouPen.Color = Color.FromArgb(0, 0, 0)
-                ouGFX.DrawLine(ouPen, LastAlpha, Row - 2, LA, Row)
-                LastRed = lR
-                LastGreen = lG
-                LastBlue = lB
-                LastAlpha = LA
+                ToR = HoldsTheGradient(Row, 0, CurrentGradient)
+                ToG = HoldsTheGradient(Row, 1, CurrentGradient)
+                ToB = HoldsTheGradient(Row, 2, CurrentGradient)
+                ToA = HoldsTheGradient(Row, 3, CurrentGradient)
+                ToR = ToR / 2
+                ToG = ToG / 2
+                ToB = ToB / 2
+                ToA = ToA / 2
+                ChannelPen.Color = Color.FromArgb(255, 0, 0)
+                ChannelGFX.DrawLine(ChannelPen, LastRed, Row - 2, ToR, Row)
+                ChannelPen.Color = Color.FromArgb(0, 255, 0)
+                ChannelGFX.DrawLine(ChannelPen, LastGreen, Row - 2, ToG, Row)
+                ChannelPen.Color = Color.FromArgb(0, 0, 255)
+                ChannelGFX.DrawLine(ChannelPen, LastBlue, Row - 2, ToB, Row)
+                ChannelPen.Color = Color.FromArgb(0, 0, 0)
+                ChannelGFX.DrawLine(ChannelPen, LastAlpha, Row - 2, ToA, Row)
+                LastRed = ToR
+                LastGreen = ToG
+                LastBlue = ToB
+                LastAlpha = ToA
             Next
-            ouGFX.Dispose()
-            ouPen.Dispose()
+            ChannelGFX.Dispose()
+            ChannelPen.Dispose()
             If PictureBox4.Image IsNot Nothing Then PictureBox4.Image.Dispose()
-            PictureBox4.Image = ou
+            PictureBox4.Image = ChannelPlot
             PictureBox4.Refresh()
         End If
         ' The host receives a 256 by 5 table whose fifth column stays zero. This runs on every
