@@ -104,7 +104,7 @@ Public Class GradientDialog
     ''' lives in Mykeys and only reaches Mykeys0 on the first switch away from gradient 0 or on a
     ''' save.
     ''' </summary>
-    Private Sub Gradient_Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub GradientDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim green As Integer
         Dim red As Integer
         Dim blue As Integer
@@ -738,7 +738,7 @@ Public Class GradientDialog
     End Sub
 
 
-    Private Sub Gradient_Form_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub GradientDialog_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
 
     End Sub
 
@@ -876,8 +876,7 @@ Public Class GradientDialog
     End Sub
 
     Private Sub PictureBox3_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseMove
-        Dim x, y As Single
-        x = e.X
+        Dim y As Single
         y = e.Y
         If My_Keywork.IsDragging Then
             ' While dragging, the pointer can leave the control and report Y below 0 or above 255,
@@ -939,35 +938,35 @@ Public Class GradientDialog
     ''' Sort_Keys moves it and the sorted index is returned. Example: five keys (UBound 5) put the
     ''' new key at 5 and leave UBound at 6.
     ''' </summary>
-    Function Add_Key(ByVal a, ByVal r, ByVal g, ByVal b, ByVal Possition, ByVal workingkey)
+    Function Add_Key(ByVal a, ByVal r, ByVal g, ByVal b, ByVal Position, ByVal workingkey)
         Dim lSize As Integer = UBound(Mykeys) + 1
         Dim I
-        Dim NewSize(UBound(Mykeys)) As GradientKeys
-        For I = 0 To UBound(NewSize) - 1
-            NewSize(I).A = Mykeys(I).A
-            NewSize(I).R = Mykeys(I).R
-            NewSize(I).G = Mykeys(I).G
-            NewSize(I).B = Mykeys(I).B
-            NewSize(I).Position = Mykeys(I).Position
-            NewSize(I).SortRelated = Mykeys(I).SortRelated
+        Dim KeyCopy(UBound(Mykeys)) As GradientKeys
+        For I = 0 To UBound(KeyCopy) - 1
+            KeyCopy(I).A = Mykeys(I).A
+            KeyCopy(I).R = Mykeys(I).R
+            KeyCopy(I).G = Mykeys(I).G
+            KeyCopy(I).B = Mykeys(I).B
+            KeyCopy(I).Position = Mykeys(I).Position
+            KeyCopy(I).SortRelated = Mykeys(I).SortRelated
         Next
 
         ' ReDim without Preserve clears the array, hence the copy back.
         ReDim Mykeys(lSize)
-        For I = 0 To UBound(NewSize) - 1
-            Mykeys(I).A = NewSize(I).A
-            Mykeys(I).R = NewSize(I).R
-            Mykeys(I).G = NewSize(I).G
-            Mykeys(I).B = NewSize(I).B
-            Mykeys(I).Position = NewSize(I).Position
-            Mykeys(I).SortRelated = NewSize(I).SortRelated
+        For I = 0 To UBound(KeyCopy) - 1
+            Mykeys(I).A = KeyCopy(I).A
+            Mykeys(I).R = KeyCopy(I).R
+            Mykeys(I).G = KeyCopy(I).G
+            Mykeys(I).B = KeyCopy(I).B
+            Mykeys(I).Position = KeyCopy(I).Position
+            Mykeys(I).SortRelated = KeyCopy(I).SortRelated
         Next
 
         Mykeys(lSize - 1).A = a
         Mykeys(lSize - 1).R = r
         Mykeys(lSize - 1).G = g
         Mykeys(lSize - 1).B = b
-        Mykeys(lSize - 1).Position = Possition
+        Mykeys(lSize - 1).Position = Position
         Mykeys(lSize - 1).SortRelated = 0
         Sort_Keys(workingkey)
         Add_Key = workingkey
@@ -989,28 +988,28 @@ Public Class GradientDialog
         Dim lSize As Integer = UBound(Mykeys) - 1
         Dim I
         Dim J
-        Dim NewSize(UBound(Mykeys)) As GradientKeys
+        Dim KeyCopy(UBound(Mykeys)) As GradientKeys
 
         J = 0
-        For I = 0 To UBound(NewSize) - 1
+        For I = 0 To UBound(KeyCopy) - 1
             If I <> workingkey Then
-                NewSize(J).A = Mykeys(I).A
-                NewSize(J).R = Mykeys(I).R
-                NewSize(J).G = Mykeys(I).G
-                NewSize(J).B = Mykeys(I).B
-                NewSize(J).Position = Mykeys(I).Position
-                NewSize(J).SortRelated = Mykeys(I).SortRelated
+                KeyCopy(J).A = Mykeys(I).A
+                KeyCopy(J).R = Mykeys(I).R
+                KeyCopy(J).G = Mykeys(I).G
+                KeyCopy(J).B = Mykeys(I).B
+                KeyCopy(J).Position = Mykeys(I).Position
+                KeyCopy(J).SortRelated = Mykeys(I).SortRelated
                 J += 1
             End If
         Next
         ReDim Mykeys(lSize)
-        For I = 0 To UBound(NewSize) - 1
-            Mykeys(I).A = NewSize(I).A
-            Mykeys(I).R = NewSize(I).R
-            Mykeys(I).G = NewSize(I).G
-            Mykeys(I).B = NewSize(I).B
-            Mykeys(I).Position = NewSize(I).Position
-            Mykeys(I).SortRelated = NewSize(I).SortRelated
+        For I = 0 To UBound(KeyCopy) - 1
+            Mykeys(I).A = KeyCopy(I).A
+            Mykeys(I).R = KeyCopy(I).R
+            Mykeys(I).G = KeyCopy(I).G
+            Mykeys(I).B = KeyCopy(I).B
+            Mykeys(I).Position = KeyCopy(I).Position
+            Mykeys(I).SortRelated = KeyCopy(I).SortRelated
         Next
         Delete_Key = clamp(workingkey - 1, 0, UBound(Mykeys))
     End Function
@@ -1042,8 +1041,7 @@ Public Class GradientDialog
     End Sub
 
     Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
-        Dim x, y As Single
-        x = e.X
+        Dim y As Single
         y = e.Y
         If My_Keywork.IsDragging Then
             Mykeys(My_Keywork.WorkingKey).Position = CByte(clamp(y, 0, 255))
@@ -1111,19 +1109,18 @@ Public Class GradientDialog
               ByVal h As Single, ByVal s As Single, ByVal v As Single)
 
     ''' <summary>
-    ''' Despite its name, this handler is bound to the linear item. All these handlers set the
-    ''' checks before FillGradient because FillGradient reads the mode from the checks, not from
-    ''' GradientSettings. GradientSettings is only used to restore the checks when gradients are
-    ''' switched.
+    ''' All these interpolation and colour model handlers set the checks before FillGradient because
+    ''' FillGradient reads the mode from the checks, not from GradientSettings. GradientSettings is
+    ''' only used to restore the checks when gradients are switched.
     ''' </summary>
-    Private Sub CubicInterpolationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinearInterpolationToolStripMenuItem.Click
+    Private Sub LinearInterpolationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinearInterpolationToolStripMenuItem.Click
         LinearInterpolationToolStripMenuItem.Checked = True
         CosineInterpolationToolStripMenuItem.Checked = False
         CubicInterpolationToolStripMenuItem.Checked = False
         GradientSettings(CurrentGradient).Interpolation = 0
         FillGradient()
     End Sub
-    Private Sub CubicInterpolationToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CubicInterpolationToolStripMenuItem.Click
+    Private Sub CubicInterpolationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CubicInterpolationToolStripMenuItem.Click
         LinearInterpolationToolStripMenuItem.Checked = False
         CosineInterpolationToolStripMenuItem.Checked = False
         CubicInterpolationToolStripMenuItem.Checked = True
