@@ -185,7 +185,7 @@ Public Class MatteCutterTests
 
         ' eight blocks of 1024 bytes: red, green, blue 256 bytes each
         Dim item As ToolStripItem = form.ToolStripDropDownButton1.DropDownItems.Cast(Of ToolStripItem)().First(Function(x) x.Text = "a.grd")
-        CallPrivate(form, "toolStripDropDownItem_DropDownItemClicked", form.ToolStripDropDownButton1, New ToolStripItemClickedEventArgs(item))
+        CallPrivate(form, "ToolStripDropDownButton1_DropDownItemClicked", form.ToolStripDropDownButton1, New ToolStripItemClickedEventArgs(item))
         Dim bytes As Byte() = File.ReadAllBytes(Path.Combine(folder, "a.grd"))
         For j As Integer = 0 To 7
             Dim gradient As Byte(,) = host.Dog_GetGradient(j)

@@ -31,8 +31,7 @@ Public Class Form1
     Public maingbuffer(0, 0) As Byte
     Public mainbbuffer(0, 0) As Byte
     ''' <summary>
-    ''' Size of the host image, read once in Load. RenderTexture has parameters with the same names
-    ''' that hide these fields.
+    ''' Size of the host image, read once in Load.
     ''' </summary>
     Public tw As Integer
     Public th As Integer
@@ -73,7 +72,7 @@ Public Class Form1
 
         Dogwaffle = CreateObject("Dogwaffle.Dogwaffle_Class")
 
-        Dim v As Integer
+        Dim TextIndex As Integer
         ' The image size is read only here. If the host image is resized while the dialog is open,
         ' the buffers fetched later no longer match tw/th.
         tw = Dogwaffle.Dog_BufferWidth()
@@ -83,8 +82,8 @@ Public Class Form1
         ' The code relies on Dog_ColorToRGB writing r, g and b back through its arguments.
         Dim r, g, b As Integer
         Dim i As Integer
-        v = Dogwaffle.Dog_GetInterfacePen("text")
-        Dogwaffle.Dog_ColorToRGB(v, r, g, b)
+        TextIndex = Dogwaffle.Dog_GetInterfacePen("text")
+        Dogwaffle.Dog_ColorToRGB(TextIndex, r, g, b)
         ' now the groupbox text color
         For i = 0 To Panel1.Controls.Count - 1
             ' Controls lists only direct children, so each nested panel needs its own loop. Only
@@ -130,10 +129,10 @@ Public Class Form1
         Next
         ' now the panel color
         Try
-            Dim i2 As Integer
+            Dim ColorIndex As Integer
             ' If the lookup fails, the form keeps its designer background.
-            i2 = Dogwaffle.Dog_GetInterfacePen("background")
-            Dogwaffle.Dog_ColorToRGB(i2, r, g, b)
+            ColorIndex = Dogwaffle.Dog_GetInterfacePen("background")
+            Dogwaffle.Dog_ColorToRGB(ColorIndex, r, g, b)
             Me.BackColor = Color.FromArgb(r, g, b)
         Catch ex As Exception
         End Try
@@ -302,11 +301,11 @@ Public Class Form1
         ' ************************************************************************************************
         GradientArray = Dogwaffle.Dog_GetGradient(CurrentGradient)
         ' render a (small) sample of the filters effect
-        Dim framesize, fwh As Integer
+        Dim framesize, fw As Integer
         Dim matte2size As Integer
         Dim matte1size As Integer
         Dim mr, mg, mb As Integer
-        Dim k, l, m, wh As Integer
+        Dim k, l, m, fh As Integer
         Dim c2r, c2g, c2b As Integer
         Dim mattecolor As Integer
         Dim doft As Boolean
@@ -331,23 +330,21 @@ Public Class Form1
         foamcorer = Button2.BackColor.R
         foamcoreg = Button2.BackColor.G
         foamcoreb = Button2.BackColor.B
-        Dim stw As Integer
         Dim sth As Integer
+        Dim stw As Integer
         ' Full output size. For example, tw = 640 with frame, matte 1 and matte 2 all 80 gives 640
         ' + 160 + 160 + 160 = 1120.
-        fwh = Int((tw + (framesize * 2) + (matte1size * 2) + (matte2size * 2)))
-        wh = Int((th + (framesize * 2) + (matte1size * 2) + (matte2size * 2)))
-        ' sth holds the preview width and stw the preview height. The bitmap and the loops below
-        ' use them that way.
-        sth = PictureBox1.Width
-        stw = PictureBox1.Height
-        Dim newbitmap As New Bitmap(sth, stw, Imaging.PixelFormat.Format24bppRgb)
+        fw = Int((tw + (framesize * 2) + (matte1size * 2) + (matte2size * 2)))
+        fh = Int((th + (framesize * 2) + (matte1size * 2) + (matte2size * 2)))
+        stw = PictureBox1.Width
+        sth = PictureBox1.Height
+        Dim newbitmap As New Bitmap(stw, sth, Imaging.PixelFormat.Format24bppRgb)
         ' size the buffers for the internal buffer
-        ReDim MainRbuffer2(fwh, wh)
-        ' ReDim takes upper bounds, so each buffer is (fwh + 1) by (wh + 1). Column fwh and row wh
+        ReDim MainRbuffer2(fw, fh)
+        ' ReDim takes upper bounds, so each buffer is (fw + 1) by (fh + 1). Column fw and row fh
         ' are never drawn and stay 0.
-        ReDim MainGBuffer2(fwh, wh)
-        ReDim Mainbbuffer2(fwh, wh)
+        ReDim MainGBuffer2(fw, fh)
+        ReDim Mainbbuffer2(fw, fh)
         ' These must match tw by th, because the copy loop below reads them up to (tw - 1, th -
         ' 1).
         mainrbuffer = Dogwaffle.dog_GetRbuffer
@@ -367,7 +364,7 @@ Public Class Form1
             g = GradientArray(k, 1)
             b = GradientArray(k, 2)
             ' outside frame
-            For x As Integer = y To fwh - 1 - y
+            For x As Integer = y To fw - 1 - y
                 MainRbuffer2(x, y) = r
                 MainGBuffer2(x, y) = g
                 Mainbbuffer2(x, y) = b
@@ -383,7 +380,7 @@ Public Class Form1
             g = GradientArray(m, 1)
             b = GradientArray(m, 2)
             ' outside frame
-            For y As Integer = x To wh - 1 - x
+            For y As Integer = x To fh - 1 - x
                 MainRbuffer2(x, y) = r
                 MainGBuffer2(x, y) = g
                 Mainbbuffer2(x, y) = b
@@ -396,10 +393,10 @@ Public Class Form1
             g = GradientArray(k, 1)
             b = GradientArray(k, 2)
             ' outside frame
-            For x As Integer = y To fwh - 1 - y
-                MainRbuffer2(x, wh - 1 - y) = r
-                MainGBuffer2(x, wh - 1 - y) = g
-                Mainbbuffer2(x, wh - 1 - y) = b
+            For x As Integer = y To fw - 1 - y
+                MainRbuffer2(x, fh - 1 - y) = r
+                MainGBuffer2(x, fh - 1 - y) = g
+                Mainbbuffer2(x, fh - 1 - y) = b
             Next
         Next
         For x As Integer = 0 To framesize - 1
@@ -409,10 +406,10 @@ Public Class Form1
             g = GradientArray(m, 1)
             b = GradientArray(m, 2)
             ' outside frame
-            For y As Integer = x To wh - 1 - x
-                MainRbuffer2(fwh - 1 - x, y) = r
-                MainGBuffer2(fwh - 1 - x, y) = g
-                Mainbbuffer2(fwh - 1 - x, y) = b
+            For y As Integer = x To fh - 1 - x
+                MainRbuffer2(fw - 1 - x, y) = r
+                MainGBuffer2(fw - 1 - x, y) = g
+                Mainbbuffer2(fw - 1 - x, y) = b
             Next
         Next
         ' *********************************************************************************************
@@ -421,10 +418,10 @@ Public Class Form1
         If ComboBox1.SelectedIndex > 0 Then
             ' The texture only tints what is already in the buffers, so it must run after the
             ' gradient bands and before the mattes cover the inner area.
-            Call RenderTexture(fwh, wh, 0, framesize, matte1size, matte2size)
-            Call RenderTexture(fwh, wh, 1, framesize, matte1size, matte2size)
-            Call RenderTexture(fwh, wh, 2, framesize, matte1size, matte2size)
-            Call RenderTexture(fwh, wh, 3, framesize, matte1size, matte2size)
+            Call RenderTexture(fw, fh, 0, framesize, matte1size, matte2size)
+            Call RenderTexture(fw, fh, 1, framesize, matte1size, matte2size)
+            Call RenderTexture(fw, fh, 2, framesize, matte1size, matte2size)
+            Call RenderTexture(fw, fh, 3, framesize, matte1size, matte2size)
         End If
         ' Foam-core strip width. Integer assignment rounds, so framesize 80 gives 3, 62 gives 2
         ' and 63 gives 3; the minimum is 2. It depends on the frame size, not on the matte size.
@@ -439,9 +436,9 @@ Public Class Form1
         ' ************************************************************************************************
         ' *                          RENDER THE 1st MATTE (MATTE 1)                                       *
         ' ************************************************************************************************
-        For y As Integer = framesize To (wh - 1 - framesize)
+        For y As Integer = framesize To (fh - 1 - framesize)
             If dopaper = True Then
-                For x As Integer = framesize To (fwh - 1 - framesize)
+                For x As Integer = framesize To (fw - 1 - framesize)
                     ' The bump is centred on 128 and scaled by the intensity. A bump of 200 at
                     ' intensity 25 (val 0.25) gives 72 * 0.25 = 18; a bump of 130 gives 0.5, which
                     ' rounds to 0. The tile is indexed by output position, so both mattes share
@@ -455,7 +452,7 @@ Public Class Form1
                     Mainbbuffer2(x, y) = clamp(mb + mattecolor, 0.0, 255.0)
                 Next
             Else
-                For x As Integer = framesize To (fwh - 1 - framesize)
+                For x As Integer = framesize To (fw - 1 - framesize)
                     MainRbuffer2(x, y) = mr
                     MainGBuffer2(x, y) = mg
                     Mainbbuffer2(x, y) = mb
@@ -468,8 +465,8 @@ Public Class Form1
             ' its interior, leaving an h-wide strip. With frame 80, matte 1 80 and h = 3, the
             ' strip is columns and rows 157..159. If matte1size < h, the strip reaches outward
             ' into the frame, at most to its outer edge.
-            For y As Integer = Math.Max(framesize + (matte1size - h), 0) To (wh - 1 - Math.Max(framesize + (matte1size - h), 0))
-                For x As Integer = Math.Max(framesize + (matte1size - h), 0) To (fwh - 1 - Math.Max(framesize + (matte1size - h), 0))
+            For y As Integer = Math.Max(framesize + (matte1size - h), 0) To (fh - 1 - Math.Max(framesize + (matte1size - h), 0))
+                For x As Integer = Math.Max(framesize + (matte1size - h), 0) To (fw - 1 - Math.Max(framesize + (matte1size - h), 0))
                     MainRbuffer2(x, y) = foamcorer
                     MainGBuffer2(x, y) = foamcoreg
                     Mainbbuffer2(x, y) = foamcoreb
@@ -479,9 +476,9 @@ Public Class Form1
         ' ************************************************************************************************
         ' *                          RENDER THE 2ND MATTE (MATTE 2)                                       *
         ' ************************************************************************************************
-        For y As Integer = framesize + matte1size To (wh - 1 - (framesize + matte1size))
+        For y As Integer = framesize + matte1size To (fh - 1 - (framesize + matte1size))
             If dopaper = True Then
-                For x As Integer = framesize + matte1size To (fwh - 1 - (framesize + matte1size))
+                For x As Integer = framesize + matte1size To (fw - 1 - (framesize + matte1size))
                     mattecolor = PaperBump(x Mod PaperWidth, y Mod PaperHeight) - 128
                     mattecolor = (mattecolor) * val
                     MainRbuffer2(x, y) = clamp(c2r + mattecolor, 0.0, 255.0)
@@ -489,7 +486,7 @@ Public Class Form1
                     Mainbbuffer2(x, y) = clamp(c2b + mattecolor, 0.0, 255.0)
                 Next
             Else
-                For x As Integer = framesize + matte1size To (fwh - 1 - (framesize + matte1size))
+                For x As Integer = framesize + matte1size To (fw - 1 - (framesize + matte1size))
                     MainRbuffer2(x, y) = c2r
                     MainGBuffer2(x, y) = c2g
                     Mainbbuffer2(x, y) = c2b
@@ -500,8 +497,8 @@ Public Class Form1
         If doft = True Then
             ' Same idea: after the image copy below, only an h-wide strip just outside the image
             ' stays visible.
-            For y As Integer = Math.Max(framesize + matte1size + (matte2size - h), 0) To (wh - 1 - Math.Max(framesize + matte1size + (matte2size - h), 0))
-                For x As Integer = Math.Max(framesize + matte1size + (matte2size - h), 0) To (fwh - 1 - Math.Max(framesize + matte1size + (matte2size - h), 0))
+            For y As Integer = Math.Max(framesize + matte1size + (matte2size - h), 0) To (fh - 1 - Math.Max(framesize + matte1size + (matte2size - h), 0))
+                For x As Integer = Math.Max(framesize + matte1size + (matte2size - h), 0) To (fw - 1 - Math.Max(framesize + matte1size + (matte2size - h), 0))
                     MainRbuffer2(x, y) = foamcorer
                     MainGBuffer2(x, y) = foamcoreg
                     Mainbbuffer2(x, y) = foamcoreb
@@ -533,25 +530,25 @@ Public Class Form1
         ' *********************************************************************************************
         Dim newbitmapdata As Imaging.BitmapData
         Dim ptr As IntPtr
+        Dim totalbytes As Integer
         Dim stride As Integer
-        Dim stride2 As Integer
         ' now render the information to the preview window
         Dim rgbvalues As Byte()
         ' 24bpp locks as 3 bytes per pixel in B, G, R order. Stride can include row padding, so
-        ' rows are addressed by stride2 and the byte array is Stride * height.
-        newbitmapdata = newbitmap.LockBits(New Rectangle(0, 0, sth, stw), Imaging.ImageLockMode.ReadWrite, newbitmap.PixelFormat)
+        ' rows are addressed by stride and the byte array is Stride * height.
+        newbitmapdata = newbitmap.LockBits(New Rectangle(0, 0, stw, sth), Imaging.ImageLockMode.ReadWrite, newbitmap.PixelFormat)
         ptr = newbitmapdata.Scan0
-        stride = newbitmapdata.Stride * stw
-        stride2 = newbitmapdata.Stride
-        ReDim rgbvalues(stride - 1)
-        For y As Integer = 0 To stw - 1
-            ' Nearest-sample scaling. Integer assignment rounds, so for example stw 273 and wh 960
-            ' give y = 136 -> 478. The index can reach fwh or wh when the output is less than
+        totalbytes = newbitmapdata.Stride * sth
+        stride = newbitmapdata.Stride
+        ReDim rgbvalues(totalbytes - 1)
+        For y As Integer = 0 To sth - 1
+            ' Nearest-sample scaling. Integer assignment rounds, so for example sth 273 and fh 960
+            ' give y = 136 -> 478. The index can reach fw or fh when the output is less than
             ' twice the preview size; the extra ReDim element keeps it in range.
-            k = y / stw * wh
-            For x As Integer = 0 To sth - 1
-                m = x / sth * fwh
-                l = x * 3 + (y * stride2)
+            k = y / sth * fh
+            For x As Integer = 0 To stw - 1
+                m = x / stw * fw
+                l = x * 3 + (y * stride)
                 r = MainRbuffer2(m, k)
                 g = MainGBuffer2(m, k)
                 b = Mainbbuffer2(m, k)
@@ -560,17 +557,17 @@ Public Class Form1
                 rgbvalues(l + 2) = r
             Next
         Next
-        System.Runtime.InteropServices.Marshal.Copy(rgbvalues, 0, ptr, stride)
+        System.Runtime.InteropServices.Marshal.Copy(rgbvalues, 0, ptr, totalbytes)
         newbitmap.UnlockBits(newbitmapdata)
         ' Mono under X paints no 24-bit image on screen, so the box shows a 32-bit copy.
         If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = New Bitmap(newbitmap)
         newbitmap.Dispose()
         ' Ok path. The host buffer is resized before the three channels are handed over; the
-        ' arrays passed are (fwh + 1) by (wh + 1) as created by ReDim.
+        ' arrays passed are (fw + 1) by (fh + 1) as created by ReDim.
         If preview <> True Then
             Me.WindowState = FormWindowState.Minimized
-            Dogwaffle.Dog_ChangeBufferSize(fwh, wh, 0, 0, 0, 4)
+            Dogwaffle.Dog_ChangeBufferSize(fw, fh, 0, 0, 0, 4)
             Dogwaffle.dog_SetRbuffer(MainRbuffer2)
             Dogwaffle.dog_SetGbuffer(MainGBuffer2)
             Dogwaffle.dog_Setbbuffer(Mainbbuffer2)
@@ -581,11 +578,10 @@ Public Class Form1
         Me.Cursor = Me.DefaultCursor
     End Sub
     ''' <summary>
-    ''' Tints one frame side in place. Here tw and th are the parameters (DoRender passes fwh and
-    ''' wh), not the source image fields. Index 1 of ComboBox1 is wood grain, 2 is antique and 3 is
-    ''' sponge.
+    ''' Tints one frame side in place; fw and fh are the framed size DoRender builds. Index 1 of
+    ''' ComboBox1 is wood grain, 2 is antique and 3 is sponge.
     ''' </summary>
-    Function RenderTexture(ByVal tw As Integer, ByVal th As Integer, ByVal orientation As Integer, ByVal framesize As Integer, ByVal matte1size As Integer, ByVal matte2size As Integer)
+    Function RenderTexture(ByVal fw As Integer, ByVal fh As Integer, ByVal orientation As Integer, ByVal framesize As Integer, ByVal matte1size As Integer, ByVal matte2size As Integer)
         Dim val As Single
         Dim w, h As Integer
         Dim v3, v1, v2, v5 As Single
@@ -620,11 +616,11 @@ Public Class Form1
         If orientation = 0 Then
             If ComboBox1.SelectedIndex = 1 Then
                 For j As Integer = 0 To framesize - 1
-                    ' w is j + 1 here, so row j covers columns j+1 to tw-2-j, one pixel inside the
+                    ' w is j + 1 here, so row j covers columns j+1 to fw-2-j, one pixel inside the
                     ' frame band's span at each end.
                     w = w + 1
                     c(1) = j * ofy
-                    For i As Integer = w To tw - 1 - w
+                    For i As Integer = w To fw - 1 - w
                         c(0) = i * ofx
                         v3 = noise2(c(0))
                         v3 = 127 + (v3 * 127)
@@ -649,7 +645,7 @@ Public Class Form1
                 For j As Integer = 0 To framesize - 1
                     c(1) = j * ofy
                     w = w + 1
-                    For i As Integer = w To tw - 1 - w
+                    For i As Integer = w To fw - 1 - w
                         c(0) = i * ofx
                         v3 = noise2(c(0))
                         c(2) = (v3 * 15)
@@ -673,7 +669,7 @@ Public Class Form1
                 ofy = 0.025 / val
                 For j As Integer = 0 To framesize - 1
                     w = w + 1
-                    For i As Integer = w To tw - 1 - w
+                    For i As Integer = w To fw - 1 - w
                         v = 0
                         ' Two octaves, each summing noise at one step and at double that step. The
                         ' result is averaged by the 0.5 below.
@@ -715,7 +711,7 @@ Public Class Form1
                 w = 0
                 For j As Integer = 0 To framesize - 1
                     w = w + 1
-                    For i As Integer = w To th - 1 - w
+                    For i As Integer = w To fh - 1 - w
                         c(1) = i * ofy
                         c(0) = j * ofx
                         v3 = noise2(c(0))
@@ -740,7 +736,7 @@ Public Class Form1
                 w = 0
                 For j As Integer = 0 To framesize - 1
                     w = w + 1
-                    For i As Integer = w To th - 1 - w
+                    For i As Integer = w To fh - 1 - w
                         c(1) = i * ofy
                         c(0) = j * ofx
                         v3 = noise2(c(0))
@@ -767,7 +763,7 @@ Public Class Form1
                 w = 0
                 For j As Integer = 0 To framesize - 1
                     w = w + 1
-                    For i As Integer = w To th - 1 - w
+                    For i As Integer = w To fh - 1 - w
                         v = 0
                         For cyc = 1 To 2
                             c(1) = i * ofy * cyc
@@ -801,12 +797,12 @@ Public Class Form1
         ' ***************************************************************************************************************************************
         If orientation = 2 Then
             If ComboBox1.SelectedIndex = 1 Then
-                ' This runs from th-1 down to th-framesize, which is framesize rows; framesize
-                ' 80 covers rows th-1..th-80. framesize 0 gives no rows.
-                For j As Integer = th - 1 To th - framesize Step -1
+                ' This runs from fh-1 down to fh-framesize, which is framesize rows; framesize
+                ' 80 covers rows fh-1..fh-80. framesize 0 gives no rows.
+                For j As Integer = fh - 1 To fh - framesize Step -1
                     w = w + 1
                     c(1) = j * ofy
-                    For i As Integer = w To tw - 1 - w
+                    For i As Integer = w To fw - 1 - w
                         c(0) = i * ofx
                         v3 = noise2(c(0))
                         v3 = 127 + (v3 * 127)
@@ -826,10 +822,10 @@ Public Class Form1
             If ComboBox1.SelectedIndex = 2 Then
                 ofx = 0.03 / val
                 ofy = 0.03 / val
-                For j As Integer = th - 1 To th - framesize Step -1
+                For j As Integer = fh - 1 To fh - framesize Step -1
                     c(1) = j * ofy
                     w = w + 1
-                    For i As Integer = w To tw - 1 - w
+                    For i As Integer = w To fw - 1 - w
                         c(0) = i * ofx
                         v3 = noise2(c(0))
                         c(2) = (v3 * 15)
@@ -851,9 +847,9 @@ Public Class Form1
             If ComboBox1.SelectedIndex = 3 Then
                 ofx = 0.025 / val
                 ofy = 0.025 / val
-                For j As Integer = th - 1 To th - framesize Step -1
+                For j As Integer = fh - 1 To fh - framesize Step -1
                     w = w + 1
-                    For i As Integer = w To tw - 1 - w
+                    For i As Integer = w To fw - 1 - w
                         v = 0
                         For cyc = 1 To 2
                             c(1) = j * ofy * cyc
@@ -888,11 +884,11 @@ Public Class Form1
             If ComboBox1.SelectedIndex = 1 Then
                 h = 0
                 w = 0
-                For j As Integer = tw - 1 To tw - framesize Step -1
+                For j As Integer = fw - 1 To fw - framesize Step -1
                     w = w + 1
-                    ' Walks the column bottom to top. It covers the same rows w..th-1-w as the
+                    ' Walks the column bottom to top. It covers the same rows w..fh-1-w as the
                     ' left side.
-                    For i As Integer = th - 1 - w To w Step -1
+                    For i As Integer = fh - 1 - w To w Step -1
                         c(1) = i * ofy
                         c(0) = j * ofx
                         v3 = noise2(c(0))
@@ -915,9 +911,9 @@ Public Class Form1
                 ofy = 0.03 / val
                 h = 0
                 w = 0
-                For j As Integer = tw - 1 To tw - framesize Step -1
+                For j As Integer = fw - 1 To fw - framesize Step -1
                     w = w + 1
-                    For i As Integer = th - 1 - w To w Step -1
+                    For i As Integer = fh - 1 - w To w Step -1
                         c(1) = i * ofy
                         c(0) = j * ofx
                         v3 = noise2(c(0))
@@ -942,9 +938,9 @@ Public Class Form1
                 ofy = 0.025 / val
                 h = 0
                 w = 0
-                For j As Integer = tw - 1 To tw - framesize Step -1
+                For j As Integer = fw - 1 To fw - framesize Step -1
                     w = w + 1
-                    For i As Integer = th - 1 - w To w Step -1
+                    For i As Integer = fh - 1 - w To w Step -1
                         v = 0
                         For cyc = 1 To 2
                             c(1) = i * ofy * cyc
@@ -1143,7 +1139,7 @@ Public Class Form1
         Loop
     End Sub
 
-    Private Sub toolStripDropDownItem_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ToolStripDropDownButton1.DropDownItemClicked
+    Private Sub ToolStripDropDownButton1_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ToolStripDropDownButton1.DropDownItemClicked
         Dim sTmp As String = e.ClickedItem.Text()
         LoadGradient(sTmp)
     End Sub
@@ -1266,15 +1262,15 @@ Public Class Form1
     ''' </summary>
     Private Sub NumericUpDown4_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown4.ValueChanged
         ' get the gradient files
-        Dim filenum, mynumberint As Integer
+        Dim filecount, mynumberint As Integer
         Dim ss As String
         ' valid values 0-255 so we can't use absolute, since first check after 0 would be 255
-        filenum = ToolStripDropDownButton1.DropDownItems.Count() ' When the value changes this collects the updated count ... therefore displaying a new value for each increment or decrement
-        If filenum = 0 Then Exit Sub
+        filecount = ToolStripDropDownButton1.DropDownItems.Count() ' When the value changes this collects the updated count ... therefore displaying a new value for each increment or decrement
+        If filecount = 0 Then Exit Sub
         mynumberint = NumericUpDown4.Value()
         ' This wraps into 0..count-1. With 3 files, -1 gives 2 and 4 gives 1. Items are in the
         ' order Dir returned them.
-        mynumberint = CInt(NewMod(mynumberint, filenum))
+        mynumberint = CInt(NewMod(mynumberint, filecount))
         ss = Me.ToolStripDropDownButton1.DropDownItems(mynumberint).Text
         Call LoadGradient(ss)
     End Sub
