@@ -11,9 +11,9 @@ Module Module1
         Dim y As Integer
         Dim z As Integer
 
-        Dim Yn As Single
-        Dim Yp As Single
-        Dim Ya As Single
+        Dim Yprev As Single
+        Dim Ycur As Single
+        Dim Ynext As Single
 
 
         If Form1.ComboBox2.SelectedIndex = 0 Then
@@ -56,7 +56,7 @@ Module Module1
 
 
         If Form1.ComboBox2.SelectedIndex = 3 Then
-            'сantor
+            'cantor
             For i = 0 To 255
 
                 ' Zero up to i = 127, then rises 12 per step and clamps at 255 from i = 149 (22 *
@@ -79,10 +79,10 @@ Module Module1
         For z = 1 To 4
             ' Stops at 254 so i - 1 and i + 1 stay in bounds; entries 0 and 255 are not averaged.
             For i = 1 To 254
-                Yn = saw(i - 1)
-                Yp = saw(i)
-                Ya = saw(i + 1)
-                saw2(i) = (Yn + Yp + Ya) / 3
+                Yprev = saw(i - 1)
+                Ycur = saw(i)
+                Ynext = saw(i + 1)
+                saw2(i) = (Yprev + Ycur + Ynext) / 3
             Next i
             Array.Copy(saw2, saw, saw.Length)
         Next z
