@@ -175,10 +175,10 @@ Public Class BrowserTests
     Sub ViewsFromBothMenusAndGroupsOnOff()
         Dim form As VisualBrowser = OpenBrowser()
         Dim menus As New Dictionary(Of ToolStripMenuItem, View) From {
-            {form.SmallIconToolStripMenuItem, View.SmallIcon}, {form.ListToolStripMenuItem, View.Tile},
-            {form.ListToolStripMenuItem1, View.List}, {form.DetailsToolStripMenuItem, View.Details},
+            {form.SmallIconToolStripMenuItem, View.SmallIcon}, {form.TileToolStripMenuItem, View.Tile},
+            {form.ListToolStripMenuItem, View.List}, {form.DetailsToolStripMenuItem, View.Details},
             {form.LargeIconToolStripMenuItem, View.LargeIcon}, {form.SmallIconToolStripMenuItem1, View.SmallIcon},
-            {form.TileToolStripMenuItem, View.Tile}, {form.SplitToolStripMenuItem, View.List},
+            {form.TileToolStripMenuItem1, View.Tile}, {form.ListToolStripMenuItem1, View.List},
             {form.LargeIconToolStripMenuItem1, View.LargeIcon}}
         For Each pair In menus
             pair.Key.PerformClick()

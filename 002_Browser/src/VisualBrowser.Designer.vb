@@ -79,8 +79,8 @@ Partial Class VisualBrowser
     Me.ToolStripDropDownButton1 = New System.Windows.Forms.ToolStripDropDownButton
     Me.LargeIconToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
     Me.SmallIconToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
-    Me.TileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-    Me.SplitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+    Me.TileToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+    Me.ListToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
     Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator
     Me.ShowGroupsToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
     Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator
@@ -93,8 +93,8 @@ Partial Class VisualBrowser
     Me.ToolStripSplitButton1 = New System.Windows.Forms.ToolStripDropDownButton
     Me.LargeIconToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
     Me.SmallIconToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+    Me.TileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
     Me.ListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-    Me.ListToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
     Me.DetailsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
     Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
     Me.ShowGroupsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -709,7 +709,7 @@ Partial Class VisualBrowser
     '
     'ToolStripDropDownButton1
     '
-    Me.ToolStripDropDownButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LargeIconToolStripMenuItem1, Me.SmallIconToolStripMenuItem1, Me.TileToolStripMenuItem, Me.SplitToolStripMenuItem, Me.ToolStripSeparator4, Me.ShowGroupsToolStripMenuItem1, Me.ToolStripSeparator5, Me.ToolStripMenuItem1, Me.ReloadThumbnailsToolStripMenuItem})
+    Me.ToolStripDropDownButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LargeIconToolStripMenuItem1, Me.SmallIconToolStripMenuItem1, Me.TileToolStripMenuItem1, Me.ListToolStripMenuItem1, Me.ToolStripSeparator4, Me.ShowGroupsToolStripMenuItem1, Me.ToolStripSeparator5, Me.ToolStripMenuItem1, Me.ReloadThumbnailsToolStripMenuItem})
     Me.ToolStripDropDownButton1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
     Me.ToolStripDropDownButton1.Image = CType(resources.GetObject("ToolStripDropDownButton1.Image"), System.Drawing.Image)
     Me.ToolStripDropDownButton1.ImageTransparentColor = System.Drawing.Color.Magenta
@@ -731,17 +731,17 @@ Partial Class VisualBrowser
     Me.SmallIconToolStripMenuItem1.Size = New System.Drawing.Size(179, 22)
     Me.SmallIconToolStripMenuItem1.Text = "Small icon"
     '
-    'TileToolStripMenuItem
+    'TileToolStripMenuItem1
     '
-    Me.TileToolStripMenuItem.Name = "TileToolStripMenuItem"
-    Me.TileToolStripMenuItem.Size = New System.Drawing.Size(179, 22)
-    Me.TileToolStripMenuItem.Text = "Tile"
+    Me.TileToolStripMenuItem1.Name = "TileToolStripMenuItem1"
+    Me.TileToolStripMenuItem1.Size = New System.Drawing.Size(179, 22)
+    Me.TileToolStripMenuItem1.Text = "Tile"
     '
-    'SplitToolStripMenuItem
+    'ListToolStripMenuItem1
     '
-    Me.SplitToolStripMenuItem.Name = "SplitToolStripMenuItem"
-    Me.SplitToolStripMenuItem.Size = New System.Drawing.Size(179, 22)
-    Me.SplitToolStripMenuItem.Text = "List"
+    Me.ListToolStripMenuItem1.Name = "ListToolStripMenuItem1"
+    Me.ListToolStripMenuItem1.Size = New System.Drawing.Size(179, 22)
+    Me.ListToolStripMenuItem1.Text = "List"
     '
     'ToolStripSeparator4
     '
@@ -802,7 +802,7 @@ Partial Class VisualBrowser
     '
     'ToolStripSplitButton1
     '
-    Me.ToolStripSplitButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LargeIconToolStripMenuItem, Me.SmallIconToolStripMenuItem, Me.ListToolStripMenuItem, Me.ListToolStripMenuItem1, Me.DetailsToolStripMenuItem, Me.ToolStripSeparator2, Me.ShowGroupsToolStripMenuItem})
+    Me.ToolStripSplitButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LargeIconToolStripMenuItem, Me.SmallIconToolStripMenuItem, Me.TileToolStripMenuItem, Me.ListToolStripMenuItem, Me.DetailsToolStripMenuItem, Me.ToolStripSeparator2, Me.ShowGroupsToolStripMenuItem})
     Me.ToolStripSplitButton1.Image = CType(resources.GetObject("ToolStripSplitButton1.Image"), System.Drawing.Image)
     Me.ToolStripSplitButton1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
     Me.ToolStripSplitButton1.ImageTransparentColor = System.Drawing.Color.Magenta
@@ -822,17 +822,17 @@ Partial Class VisualBrowser
     Me.SmallIconToolStripMenuItem.Size = New System.Drawing.Size(143, 22)
     Me.SmallIconToolStripMenuItem.Text = "Small icon"
     '
+    'TileToolStripMenuItem
+    '
+    Me.TileToolStripMenuItem.Name = "TileToolStripMenuItem"
+    Me.TileToolStripMenuItem.Size = New System.Drawing.Size(143, 22)
+    Me.TileToolStripMenuItem.Text = "Tile"
+    '
     'ListToolStripMenuItem
     '
     Me.ListToolStripMenuItem.Name = "ListToolStripMenuItem"
     Me.ListToolStripMenuItem.Size = New System.Drawing.Size(143, 22)
-    Me.ListToolStripMenuItem.Text = "Tile"
-    '
-    'ListToolStripMenuItem1
-    '
-    Me.ListToolStripMenuItem1.Name = "ListToolStripMenuItem1"
-    Me.ListToolStripMenuItem1.Size = New System.Drawing.Size(143, 22)
-    Me.ListToolStripMenuItem1.Text = "List"
+    Me.ListToolStripMenuItem.Text = "List"
     '
     'DetailsToolStripMenuItem
     '
@@ -971,8 +971,8 @@ Partial Class VisualBrowser
   Friend WithEvents ToolStripSplitButton1 As System.Windows.Forms.ToolStripDropDownButton
   Friend WithEvents LargeIconToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
   Friend WithEvents SmallIconToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents TileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
   Friend WithEvents ListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-  Friend WithEvents ListToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
   Friend WithEvents DetailsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
   Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
   Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
@@ -997,8 +997,8 @@ Partial Class VisualBrowser
   Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
   Friend WithEvents LargeIconToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
   Friend WithEvents SmallIconToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-  Friend WithEvents TileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-  Friend WithEvents SplitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents TileToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ListToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
   Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
   Friend WithEvents ShowGroupsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
   Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator

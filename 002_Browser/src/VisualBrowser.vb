@@ -672,7 +672,7 @@ ErrHandler: Exit Sub
         ListView1.View = View.LargeIcon
     End Sub
 
-    Private Sub ListToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListToolStripMenuItem1.Click
+    Private Sub ListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListToolStripMenuItem.Click
         ListView1.View = View.List
     End Sub
 
@@ -680,7 +680,7 @@ ErrHandler: Exit Sub
         ListView1.View = View.SmallIcon
     End Sub
 
-    Private Sub ListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListToolStripMenuItem.Click
+    Private Sub TileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TileToolStripMenuItem.Click
         ListView1.View = View.Tile
     End Sub
 
@@ -857,11 +857,11 @@ ErrHandler: Exit Sub
         ListView1.View = View.SmallIcon
     End Sub
 
-    Private Sub TileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TileToolStripMenuItem.Click
+    Private Sub TileToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TileToolStripMenuItem1.Click
         ListView1.View = View.Tile
     End Sub
 
-    Private Sub SplitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SplitToolStripMenuItem.Click
+    Private Sub ListToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListToolStripMenuItem1.Click
         ListView1.View = View.List
     End Sub
 
