@@ -7,7 +7,7 @@ Public Class VisualBrowser
     Private Plusbitmap As Bitmap
     ''' <summary>
     ''' Declared without a type, so its members are resolved at run time against the object created
-    ''' in Form1_Load.
+    ''' in VisualBrowser_Load.
     ''' </summary>
     Public dogwaffle
     Private DragedOffControll As Boolean 'if a drag operation ended up outside of the list
@@ -26,11 +26,11 @@ Public Class VisualBrowser
         Dim RefreshThumb As Boolean ' should we refresh the thumbnail
     End Structure
     Dim RefreshTheThumbs As Boolean = False 'force the regen of thumbnails
-    Dim Panel1Height As Integer 'Remember OldPanel heights
-    Dim Panel2Height As Integer
-    Dim Panel3height As Integer
+    Dim Row0Height As Integer 'Remember the section rows' heights
+    Dim Row1Height As Integer
+    Dim Row2Height As Integer
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub VisualBrowser_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The plus and minus glyphs come from hidden picture boxes. MakeTransparent changes those
         ' same bitmaps in place.
         MinusBitmap = Me.PictureBox11.Image
@@ -52,9 +52,9 @@ Public Class VisualBrowser
         ListView1.TileSize = New System.Drawing.Size(160, 100)
         ' These designer heights are read before any section collapses. They are the heights the
         ' section animations open back to.
-        Panel1Height = TableLayoutPanel1.RowStyles.Item(0).Height
-        Panel2Height = TableLayoutPanel1.RowStyles.Item(1).Height
-        Panel3height = TableLayoutPanel1.RowStyles.Item(2).Height
+        Row0Height = TableLayoutPanel1.RowStyles.Item(0).Height
+        Row1Height = TableLayoutPanel1.RowStyles.Item(1).Height
+        Row2Height = TableLayoutPanel1.RowStyles.Item(2).Height
         ToolStripTextBox2.Text = CurDir()
         populateFavorites()
         PopulateFolder()
@@ -661,11 +661,11 @@ ErrHandler:
 ErrHandler: Exit Sub
     End Sub
 
-    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
 
     End Sub
 
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub VisualBrowser_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
     End Sub
     Private Sub LargeIconToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LargeIconToolStripMenuItem.Click
@@ -763,16 +763,16 @@ ErrHandler: Exit Sub
     End Sub
 
     Private Sub Label1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Label1.Paint
-        Dim lagelWidth As Int32 = Label1.Width
+        Dim labelWidth As Int32 = Label1.Width
         Dim labelHeight As Int32 = Label1.Height
         ' The gradient runs from the caption colour at the bottom up to the panel colour at the
         ' top.
         Using brush As New Drawing2D.LinearGradientBrush(New Point(0, labelHeight), _
                                  New Point(0, 0), SystemColors.ActiveCaption, TableLayoutPanel1.BackColor)
-            e.Graphics.FillRectangle(brush, 0, 0, lagelWidth, labelHeight)
+            e.Graphics.FillRectangle(brush, 0, 0, labelWidth, labelHeight)
         End Using
         e.Graphics.DrawString(Label1.Text, Label1.Font, Brushes.Black, 0, 0)
-        e.Graphics.DrawRectangle(Pens.PowderBlue, 0, 0, lagelWidth - 1, labelHeight - 1)
+        e.Graphics.DrawRectangle(Pens.PowderBlue, 0, 0, labelWidth - 1, labelHeight - 1)
         ' Tag "+" means the section is collapsed and shows the plus sign; "-" is the designer's
         ' expanded state. The sign sits 24 pixels in from the right edge.
         If Label1.Tag = "+" Then
@@ -782,14 +782,14 @@ ErrHandler: Exit Sub
         End If
     End Sub
     Private Sub Label2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Label2.Paint
-        Dim lagelWidth As Int32 = Label2.Width
+        Dim labelWidth As Int32 = Label2.Width
         Dim labelHeight As Int32 = Label2.Height
         Using brush As New Drawing2D.LinearGradientBrush(New Point(0, labelHeight), _
                                  New Point(0, 0), SystemColors.ActiveCaption, TableLayoutPanel1.BackColor)
-            e.Graphics.FillRectangle(brush, 0, 0, lagelWidth, labelHeight)
+            e.Graphics.FillRectangle(brush, 0, 0, labelWidth, labelHeight)
         End Using
         e.Graphics.DrawString(Label2.Text, Label2.Font, Brushes.Black, 0, 0)
-        e.Graphics.DrawRectangle(Pens.PowderBlue, 0, 0, lagelWidth - 1, labelHeight - 1)
+        e.Graphics.DrawRectangle(Pens.PowderBlue, 0, 0, labelWidth - 1, labelHeight - 1)
         If Label2.Tag = "+" Then
             e.Graphics.DrawImage(Plusbitmap, New Point(Label2.Width - 24, 2))
         Else
@@ -797,14 +797,14 @@ ErrHandler: Exit Sub
         End If
     End Sub
     Private Sub Label3_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Label3.Paint
-        Dim lagelWidth As Int32 = Label3.Width
+        Dim labelWidth As Int32 = Label3.Width
         Dim labelHeight As Int32 = Label3.Height
         Using brush As New Drawing2D.LinearGradientBrush(New Point(0, labelHeight), _
                                  New Point(0, 0), SystemColors.ActiveCaption, TableLayoutPanel1.BackColor)
-            e.Graphics.FillRectangle(brush, 0, 0, lagelWidth, labelHeight)
+            e.Graphics.FillRectangle(brush, 0, 0, labelWidth, labelHeight)
         End Using
         e.Graphics.DrawString(Label3.Text, Label3.Font, Brushes.Black, 0, 0)
-        e.Graphics.DrawRectangle(Pens.PowderBlue, 0, 0, lagelWidth - 1, labelHeight - 1)
+        e.Graphics.DrawRectangle(Pens.PowderBlue, 0, 0, labelWidth - 1, labelHeight - 1)
         If Label3.Tag = "+" Then
             e.Graphics.DrawImage(Plusbitmap, New Point(Label3.Width - 24, 2))
         Else
@@ -821,12 +821,12 @@ ErrHandler: Exit Sub
         Dim i As Integer 'simple loop counter
         If Label1.Tag = "+" Then
             Label1.Tag = "-"
-            For i = 32 To Panel1Height
+            For i = 32 To Row0Height
                 TableLayoutPanel1.RowStyles.Item(0).Height() = i
                 Application.DoEvents()
             Next
         Else
-            For i = Panel1Height To 32 Step -1
+            For i = Row0Height To 32 Step -1
                 TableLayoutPanel1.RowStyles.Item(0).Height() = i
                 Application.DoEvents()
             Next
@@ -835,7 +835,7 @@ ErrHandler: Exit Sub
         Label1.Refresh()
     End Sub
 
-    Private Sub ToolStripButton2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
+    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         If ToolStripTextBox2.Text = "Computer" Then Exit Sub 'cant g back further
         ' With Option Compare Text, "?:\" matches a drive root such as C:\, whose parent is the
         ' volume list. "Computer" is the path text the volume view uses.
@@ -1033,12 +1033,12 @@ ErrHandler: Exit Sub
         Dim i As Integer 'simple loop counter
         If Label2.Tag = "+" Then
             Label2.Tag = "-"
-            For i = 32 To Panel2Height
+            For i = 32 To Row1Height
                 TableLayoutPanel1.RowStyles.Item(1).Height() = i
                 Application.DoEvents()
             Next
         Else
-            For i = Panel2Height To 32 Step -1
+            For i = Row1Height To 32 Step -1
                 TableLayoutPanel1.RowStyles.Item(1).Height() = i
                 Application.DoEvents()
             Next
@@ -1054,12 +1054,12 @@ ErrHandler: Exit Sub
         Dim i As Integer 'simple loop counter
         If Label3.Tag = "+" Then
             Label3.Tag = "-"
-            For i = 32 To Panel3height
+            For i = 32 To Row2Height
                 TableLayoutPanel1.RowStyles.Item(2).Height() = i
                 Application.DoEvents()
             Next
         Else
-            For i = Panel3height To 32 Step -1
+            For i = Row2Height To 32 Step -1
                 TableLayoutPanel1.RowStyles.Item(2).Height() = i
                 Application.DoEvents()
             Next
