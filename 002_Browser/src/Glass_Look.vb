@@ -11,15 +11,15 @@ Module Glass_Look
         ByRef pMarInset As MARGINS) As Long
 
     Public Sub GlassLookMe(ByVal myObject As Form)
-        Dim bBLure As Integer
+        Dim result As Integer
         Dim margins As MARGINS
         myObject.BackColor = Color.Black
         margins.cxLeftWidth = 0
-        margins.cxLeftWidth = 0
+        margins.cxRightWidth = 0
         margins.cyBottomHeight = 0
         margins.cyTopHeight = 80
 
-        bBLure = DwmExtendFrameIntoClientArea(myObject.Handle, margins)
+        result = DwmExtendFrameIntoClientArea(myObject.Handle, margins)
     End Sub
 
 End Module

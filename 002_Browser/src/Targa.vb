@@ -151,10 +151,10 @@ DoDefault:
         ' This function converts a 32bppRgb to a 24bppRgb image.
         ' It assumes the original array may contain Alpha.
 
-        Dim MyrowIndex, ColsIndex As Integer
+        Dim MyrowIndex, RowStep As Integer
         Dim MyColsIndex As Integer
         Dim DestRowIndex As Integer
-        Dim memOffset, DestMemOffset, DestMemPtr As Integer
+        Dim memOffset, DestStride, DestMemPtr As Integer
         Dim memptr As IntPtr
 
         Dim Blue, Green, Red As Byte
@@ -184,7 +184,7 @@ DoDefault:
 
         ReDim DestArray(TotalBytes - 1)
 
-        DestMemOffset = MyBitmapdata.Stride
+        DestStride = MyBitmapdata.Stride
 
         ' bytes per pixel needs to be read into source array !
 
@@ -192,11 +192,11 @@ DoDefault:
             ' use value here to avoid having to flip image
             I = TheImageHeight - 1
             J = 0
-            ColsIndex = -1
+            RowStep = -1
         Else
             I = 0
             J = TheImageHeight - 1
-            ColsIndex = 1
+            RowStep = 1
         End If
 
         ' Now increment or decrement according to orientation
@@ -205,9 +205,9 @@ DoDefault:
         ' This will require both another array and further image processing,
         ' which can be done here if desired....
 
-        For MyrowIndex = I To J Step ColsIndex
+        For MyrowIndex = I To J Step RowStep
             memOffset = MyrowIndex * (TheImageWidth * BytesPerPixel)
-            DestMemPtr = DestRowIndex * DestMemOffset
+            DestMemPtr = DestRowIndex * DestStride
             For MyColsIndex = 0 To TheImageWidth - 1
                 ' Alpha is not needed
                 If BytesPerPixel = 2 Then
