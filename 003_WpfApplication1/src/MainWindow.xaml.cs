@@ -7,7 +7,6 @@ using System.Windows.Input;
 using System.Windows.Media;
 using System.Windows.Media.Imaging;
 using System.Windows.Threading;
-using Microsoft.VisualBasic;
 using Microsoft.Win32;
 using System.IO;
 
@@ -164,10 +163,10 @@ namespace WpfApplication1
         private void Slider2_ValueChanged(object sender, RoutedPropertyChangedEventArgs<double> e)
         {
             // first, get milliseconds rounded to nearest millisecond
-            int sec = checked((int)(Math.Round(Slider2.Value)));
+            int milliseconds = checked((int)Math.Round(Slider2.Value));
 
             // next, convert to timespan 
-            TimeSpan MyTime = new TimeSpan(0, 0, 0, 0, sec);
+            TimeSpan MyTime = new TimeSpan(0, 0, 0, 0, milliseconds);
 
             // finally, to string, set content
             Label1.Content = MyTime.ToString();
@@ -197,7 +196,7 @@ namespace WpfApplication1
         /// </summary>
         private bool isSliding; 
 
-        private void slider2_ThumbEnded(object sender, DragCompletedEventArgs e)
+        private void Slider2_ThumbEnded(object sender, DragCompletedEventArgs e)
         {
             // indicate we've stopped sliding
             isSliding = false; 
@@ -238,8 +237,8 @@ namespace WpfApplication1
                 return;
 
             // Get the dimensions of the video
-            int w = Conversion.Int(MediaElement1.NaturalVideoWidth);
-            int h = Conversion.Int(MediaElement1.NaturalVideoHeight);
+            int w = MediaElement1.NaturalVideoWidth;
+            int h = MediaElement1.NaturalVideoHeight;
             // An audio-only file reports a natural size of 0. RenderTargetBitmap needs a positive
             // width and height, so nothing is captured.
             if (w <= 0 || h <= 0)
