@@ -59,28 +59,26 @@ Module _3D_stuff
         v2 = temp
     End Sub
     Function AngleOfVector(ByVal v As Point3d, ByVal w As Point3d) As Single
-        Dim theta As Single
+        Dim cosine As Single
         'Purpose  : Returns angle between two vectors
         'Accepts  : Two vectors
         'Returns  : Angle between them
         'Note     : Watch out for a possible value slightly above 1
         '           which would cause the Acos() to fail.
 
-        theta = v.x * w.x + v.y * w.y + v.z * w.z
+        cosine = v.x * w.x + v.y * w.y + v.z * w.z
         ' The dot product is not divided by the lengths, so both inputs must already be
         ' normalized. The angle is returned in radians.
-        AngleOfVector = Math.Acos(theta)
+        AngleOfVector = Math.Acos(cosine)
 
     End Function
     Function DotProduct(ByVal v As Point3d, ByVal w As Point3d) As Single
-        Dim theta As Single
         'Purpose  : Returns the dot product of two vectors.
         'Accepts  : Two vectors
         'Returns  : Dot product
         'See Also : CrossProduct
 
-        theta = v.x * w.x + v.y * w.y + v.z * w.z
-        DotProduct = theta
+        DotProduct = v.x * w.x + v.y * w.y + v.z * w.z
 
     End Function
     Function LENGTH(ByVal v As Point3d) As Single
@@ -293,11 +291,9 @@ Module _3D_stuff
         '           (a value between 0 and 1).
         'Returns  : The y value which is the fraction mu between y1 and y2.
 
-        Dim Result As Single
         ' mu 0 gives y1 and mu 1 gives y2. Example: 10 to 20 at mu 0.25 gives 12.5. A mu outside 0
         ' to 1 extrapolates.
-        Result = (y1 * (1 - mu)) + (y2 * mu)
-        Return Result
+        Return (y1 * (1 - mu)) + (y2 * mu)
 
     End Function
     Function NewRnd(ByVal max As Single) As Single
@@ -344,7 +340,7 @@ Module _3D_stuff
     ''' </summary>
     Function CrossProduct(ByVal v As Point3d, ByVal w As Point3d) As Point3d
         'Purpose  : Calculates the cross product of two vectors.
-        '           Cross Product = w x v, which is normal to both vectors
+        '           Cross Product = v x w, which is normal to both vectors
         'Accepts  : Two vectors
         'Returns  : cross product of the two vectors
         'See Also : DotProduct()
