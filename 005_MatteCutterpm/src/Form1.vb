@@ -584,15 +584,15 @@ Public Class Form1
     Function RenderTexture(ByVal fw As Integer, ByVal fh As Integer, ByVal orientation As Integer, ByVal framesize As Integer, ByVal matte1size As Integer, ByVal matte2size As Integer)
         Dim val As Single
         Dim w, h As Integer
-        Dim v3, v1, v2, v5 As Single
+        Dim tex, sawindex, sawfrac, intensity As Single
         Dim cyc As Integer
-        Dim v As Object
+        Dim texsum As Object
         ' Scale comes from NumericUpDown5, which has a minimum of 1, so val >= 0.01 and the
         ' divisions below never divide by zero.
         val = System.Convert.ToSingle(NumericUpDown5.Value / 100)
-        ' Intensity, 0.01..1. Each channel becomes c * (1 - v5) + c * v3 * v5. For example c =
-        ' 200, v5 = 0.25 and v3 = 0.5 give 150 + 25 = 175.
-        v5 = System.Convert.ToSingle(NumericUpDown6.Value / 100)
+        ' Intensity, 0.01..1. Each channel becomes c * (1 - intensity) + c * tex * intensity. For
+        ' example c = 200, intensity = 0.25 and tex = 0.5 give 150 + 25 = 175.
+        intensity = System.Convert.ToSingle(NumericUpDown6.Value / 100)
         ' render into the matte
         Dim c(3) As Single
         Dim r, g, b As Single
@@ -622,20 +622,20 @@ Public Class Form1
                     c(1) = j * ofy
                     For i As Integer = w To fw - 1 - w
                         c(0) = i * ofx
-                        v3 = noise2(c(0))
-                        v3 = 127 + (v3 * 127)
-                        ' Int floors the value. v1 and v1 + 1 are adjacent saw2 entries, and v2
-                        ' blends them linearly: 100.4 gives 0.4 * saw2(101) + 0.6 * saw2(100).
-                        v1 = Int(v3)
-                        v2 = v3 - v1
-                        v3 = (saw2(v1 + 1) * v2) + (saw2(v1) * (1 - v2))
-                        v3 = v3 / 255
+                        tex = noise2(c(0))
+                        tex = 127 + (tex * 127)
+                        ' Int floors the value. sawindex and sawindex + 1 are adjacent saw2 entries, and
+                        ' sawfrac blends them linearly: 100.4 gives 0.4 * saw2(101) + 0.6 * saw2(100).
+                        sawindex = Int(tex)
+                        sawfrac = tex - sawindex
+                        tex = (saw2(sawindex + 1) * sawfrac) + (saw2(sawindex) * (1 - sawfrac))
+                        tex = tex / 255
                         r = MainRbuffer2(i, j)
                         g = MainGBuffer2(i, j)
                         b = Mainbbuffer2(i, j)
-                        MainRbuffer2(i, j) = r * (1 - v5) + (v3 * r * v5)
-                        MainGBuffer2(i, j) = g * (1 - v5) + (v3 * g * v5)
-                        Mainbbuffer2(i, j) = b * (1 - v5) + (v3 * b * v5)
+                        MainRbuffer2(i, j) = r * (1 - intensity) + (tex * r * intensity)
+                        MainGBuffer2(i, j) = g * (1 - intensity) + (tex * g * intensity)
+                        Mainbbuffer2(i, j) = b * (1 - intensity) + (tex * b * intensity)
                     Next
                 Next
             End If
@@ -647,20 +647,20 @@ Public Class Form1
                     w = w + 1
                     For i As Integer = w To fw - 1 - w
                         c(0) = i * ofx
-                        v3 = noise2(c(0))
-                        c(2) = (v3 * 15)
-                        v3 = noise3(c(0))
-                        v3 = 127 + (v3 * 127)
-                        v1 = Int(v3)
-                        v2 = v3 - v1
-                        v3 = (saw2(v1 + 1) * v2) + (saw2(v1) * (1 - v2))
-                        v3 = v3 / 255
+                        tex = noise2(c(0))
+                        c(2) = (tex * 15)
+                        tex = noise3(c(0))
+                        tex = 127 + (tex * 127)
+                        sawindex = Int(tex)
+                        sawfrac = tex - sawindex
+                        tex = (saw2(sawindex + 1) * sawfrac) + (saw2(sawindex) * (1 - sawfrac))
+                        tex = tex / 255
                         r = MainRbuffer2(i, j)
                         g = MainGBuffer2(i, j)
                         b = Mainbbuffer2(i, j)
-                        MainRbuffer2(i, j) = (r * (1 - v5)) + (v3 * r * v5)
-                        MainGBuffer2(i, j) = (g * (1 - v5)) + (v3 * g * v5)
-                        Mainbbuffer2(i, j) = (b * (1 - v5)) + (v3 * b * v5)
+                        MainRbuffer2(i, j) = (r * (1 - intensity)) + (tex * r * intensity)
+                        MainGBuffer2(i, j) = (g * (1 - intensity)) + (tex * g * intensity)
+                        Mainbbuffer2(i, j) = (b * (1 - intensity)) + (tex * b * intensity)
                     Next
                 Next
             End If
@@ -670,33 +670,33 @@ Public Class Form1
                 For j As Integer = 0 To framesize - 1
                     w = w + 1
                     For i As Integer = w To fw - 1 - w
-                        v = 0
+                        texsum = 0
                         ' Two octaves, each summing noise at one step and at double that step. The
                         ' result is averaged by the 0.5 below.
                         For cyc = 1 To 2
                             c(1) = j * ofy * cyc
                             c(0) = i * ofx * cyc
-                            v3 = noise2(c(0))
+                            tex = noise2(c(0))
                             c(1) = j * ofy * cyc * 2
                             c(0) = i * ofx * cyc * 2
-                            v3 = v3 + noise2(c(0))
-                            v3 = 127 + (v3 * 127)
-                            ' Two samples are summed, so v3 is clamped to 0..255 before its
+                            tex = tex + noise2(c(0))
+                            tex = 127 + (tex * 127)
+                            ' Two samples are summed, so tex is clamped to 0..255 before its
                             ' integer part is used as a saw2 index.
-                            If v3 > 255 Then v3 = 255 Else If v3 < 0 Then v3 = 0
-                            v1 = Int(v3)
-                            v2 = v3 - v1
-                            v3 = (saw2(v1 + 1) * v2) + (saw2(v1) * (1 - v2))
-                            v = v + v3
+                            If tex > 255 Then tex = 255 Else If tex < 0 Then tex = 0
+                            sawindex = Int(tex)
+                            sawfrac = tex - sawindex
+                            tex = (saw2(sawindex + 1) * sawfrac) + (saw2(sawindex) * (1 - sawfrac))
+                            texsum = texsum + tex
                         Next
-                        v = v * 0.5
-                        v3 = v / 255
+                        texsum = texsum * 0.5
+                        tex = texsum / 255
                         r = MainRbuffer2(i, j)
                         g = MainGBuffer2(i, j)
                         b = Mainbbuffer2(i, j)
-                        MainRbuffer2(i, j) = (r * (1 - v5)) + (v3 * r * v5)
-                        MainGBuffer2(i, j) = (g * (1 - v5)) + (v3 * g * v5)
-                        Mainbbuffer2(i, j) = (b * (1 - v5)) + (v3 * b * v5)
+                        MainRbuffer2(i, j) = (r * (1 - intensity)) + (tex * r * intensity)
+                        MainGBuffer2(i, j) = (g * (1 - intensity)) + (tex * g * intensity)
+                        Mainbbuffer2(i, j) = (b * (1 - intensity)) + (tex * b * intensity)
                     Next
                 Next
             End If
@@ -714,18 +714,18 @@ Public Class Form1
                     For i As Integer = w To fh - 1 - w
                         c(1) = i * ofy
                         c(0) = j * ofx
-                        v3 = noise2(c(0))
-                        v3 = 127 + (v3 * 127)
-                        v1 = Int(v3)
-                        v2 = v3 - v1
-                        v3 = (saw2(v1 + 1) * v2) + (saw2(v1) * (1 - v2))
-                        v3 = v3 / 255
+                        tex = noise2(c(0))
+                        tex = 127 + (tex * 127)
+                        sawindex = Int(tex)
+                        sawfrac = tex - sawindex
+                        tex = (saw2(sawindex + 1) * sawfrac) + (saw2(sawindex) * (1 - sawfrac))
+                        tex = tex / 255
                         r = MainRbuffer2(j, i)
                         g = MainGBuffer2(j, i)
                         b = Mainbbuffer2(j, i)
-                        MainRbuffer2(j, i) = (r * (1 - v5)) + (v3 * r * v5)
-                        MainGBuffer2(j, i) = (g * (1 - v5)) + (v3 * g * v5)
-                        Mainbbuffer2(j, i) = (b * (1 - v5)) + (v3 * b * v5)
+                        MainRbuffer2(j, i) = (r * (1 - intensity)) + (tex * r * intensity)
+                        MainGBuffer2(j, i) = (g * (1 - intensity)) + (tex * g * intensity)
+                        Mainbbuffer2(j, i) = (b * (1 - intensity)) + (tex * b * intensity)
                     Next
                 Next
             End If
@@ -739,20 +739,20 @@ Public Class Form1
                     For i As Integer = w To fh - 1 - w
                         c(1) = i * ofy
                         c(0) = j * ofx
-                        v3 = noise2(c(0))
-                        c(2) = (v3 * 15)
-                        v3 = noise3(c(0))
-                        v3 = 127 + (v3 * 127)
-                        v1 = Int(v3)
-                        v2 = v3 - v1
-                        v3 = (saw2(v1 + 1) * v2) + (saw2(v1) * (1 - v2))
-                        v3 = v3 / 255
+                        tex = noise2(c(0))
+                        c(2) = (tex * 15)
+                        tex = noise3(c(0))
+                        tex = 127 + (tex * 127)
+                        sawindex = Int(tex)
+                        sawfrac = tex - sawindex
+                        tex = (saw2(sawindex + 1) * sawfrac) + (saw2(sawindex) * (1 - sawfrac))
+                        tex = tex / 255
                         r = MainRbuffer2(j, i)
                         g = MainGBuffer2(j, i)
                         b = Mainbbuffer2(j, i)
-                        MainRbuffer2(j, i) = (r * (1 - v5)) + (v3 * r * v5)
-                        MainGBuffer2(j, i) = (g * (1 - v5)) + (v3 * g * v5)
-                        Mainbbuffer2(j, i) = (b * (1 - v5)) + (v3 * b * v5)
+                        MainRbuffer2(j, i) = (r * (1 - intensity)) + (tex * r * intensity)
+                        MainGBuffer2(j, i) = (g * (1 - intensity)) + (tex * g * intensity)
+                        Mainbbuffer2(j, i) = (b * (1 - intensity)) + (tex * b * intensity)
                     Next
                 Next
             End If
@@ -764,29 +764,29 @@ Public Class Form1
                 For j As Integer = 0 To framesize - 1
                     w = w + 1
                     For i As Integer = w To fh - 1 - w
-                        v = 0
+                        texsum = 0
                         For cyc = 1 To 2
                             c(1) = i * ofy * cyc
                             c(0) = j * ofx * cyc
-                            v3 = noise2(c(0))
+                            tex = noise2(c(0))
                             c(1) = i * ofy * cyc * 2
                             c(0) = j * ofx * cyc * 2
-                            v3 = v3 + noise2(c(0))
-                            v3 = 127 + (v3 * 127)
-                            If v3 > 255 Then v3 = 255 Else If v3 < 0 Then v3 = 0
-                            v1 = Int(v3)
-                            v2 = v3 - v1
-                            v3 = (saw2(v1 + 1) * v2) + (saw2(v1) * (1 - v2))
-                            v = v + v3
+                            tex = tex + noise2(c(0))
+                            tex = 127 + (tex * 127)
+                            If tex > 255 Then tex = 255 Else If tex < 0 Then tex = 0
+                            sawindex = Int(tex)
+                            sawfrac = tex - sawindex
+                            tex = (saw2(sawindex + 1) * sawfrac) + (saw2(sawindex) * (1 - sawfrac))
+                            texsum = texsum + tex
                         Next
-                        v = v * 0.5
-                        v3 = v / 255
+                        texsum = texsum * 0.5
+                        tex = texsum / 255
                         r = MainRbuffer2(j, i)
                         g = MainGBuffer2(j, i)
                         b = Mainbbuffer2(j, i)
-                        MainRbuffer2(j, i) = r * (1 - v5) + (v3 * r * v5)
-                        MainGBuffer2(j, i) = g * (1 - v5) + (v3 * g * v5)
-                        Mainbbuffer2(j, i) = b * (1 - v5) + (v3 * b * v5)
+                        MainRbuffer2(j, i) = r * (1 - intensity) + (tex * r * intensity)
+                        MainGBuffer2(j, i) = g * (1 - intensity) + (tex * g * intensity)
+                        Mainbbuffer2(j, i) = b * (1 - intensity) + (tex * b * intensity)
                     Next
                 Next
             End If
@@ -804,18 +804,18 @@ Public Class Form1
                     c(1) = j * ofy
                     For i As Integer = w To fw - 1 - w
                         c(0) = i * ofx
-                        v3 = noise2(c(0))
-                        v3 = 127 + (v3 * 127)
-                        v1 = Int(v3)
-                        v2 = v3 - v1
-                        v3 = (saw2(v1 + 1) * v2) + (saw2(v1) * (1 - v2))
-                        v3 = v3 / 255
+                        tex = noise2(c(0))
+                        tex = 127 + (tex * 127)
+                        sawindex = Int(tex)
+                        sawfrac = tex - sawindex
+                        tex = (saw2(sawindex + 1) * sawfrac) + (saw2(sawindex) * (1 - sawfrac))
+                        tex = tex / 255
                         r = MainRbuffer2(i, j)
                         g = MainGBuffer2(i, j)
                         b = Mainbbuffer2(i, j)
-                        MainRbuffer2(i, j) = (r * (1 - v5)) + (v3 * r * v5)
-                        MainGBuffer2(i, j) = (g * (1 - v5)) + (v3 * g * v5)
-                        Mainbbuffer2(i, j) = (b * (1 - v5)) + (v3 * b * v5)
+                        MainRbuffer2(i, j) = (r * (1 - intensity)) + (tex * r * intensity)
+                        MainGBuffer2(i, j) = (g * (1 - intensity)) + (tex * g * intensity)
+                        Mainbbuffer2(i, j) = (b * (1 - intensity)) + (tex * b * intensity)
                     Next
                 Next
             End If
@@ -827,20 +827,20 @@ Public Class Form1
                     w = w + 1
                     For i As Integer = w To fw - 1 - w
                         c(0) = i * ofx
-                        v3 = noise2(c(0))
-                        c(2) = (v3 * 15)
-                        v3 = noise3(c(0))
-                        v3 = 127 + (v3 * 127)
-                        v1 = Int(v3)
-                        v2 = v3 - v1
-                        v3 = (saw2(v1 + 1) * v2) + (saw2(v1) * (1 - v2))
-                        v3 = v3 / 255
+                        tex = noise2(c(0))
+                        c(2) = (tex * 15)
+                        tex = noise3(c(0))
+                        tex = 127 + (tex * 127)
+                        sawindex = Int(tex)
+                        sawfrac = tex - sawindex
+                        tex = (saw2(sawindex + 1) * sawfrac) + (saw2(sawindex) * (1 - sawfrac))
+                        tex = tex / 255
                         r = MainRbuffer2(i, j)
                         g = MainGBuffer2(i, j)
                         b = Mainbbuffer2(i, j)
-                        MainRbuffer2(i, j) = (r * (1 - v5)) + (v3 * r * v5)
-                        MainGBuffer2(i, j) = (g * (1 - v5)) + (v3 * g * v5)
-                        Mainbbuffer2(i, j) = (b * (1 - v5)) + (v3 * b * v5)
+                        MainRbuffer2(i, j) = (r * (1 - intensity)) + (tex * r * intensity)
+                        MainGBuffer2(i, j) = (g * (1 - intensity)) + (tex * g * intensity)
+                        Mainbbuffer2(i, j) = (b * (1 - intensity)) + (tex * b * intensity)
                     Next
                 Next
             End If
@@ -850,29 +850,29 @@ Public Class Form1
                 For j As Integer = fh - 1 To fh - framesize Step -1
                     w = w + 1
                     For i As Integer = w To fw - 1 - w
-                        v = 0
+                        texsum = 0
                         For cyc = 1 To 2
                             c(1) = j * ofy * cyc
                             c(0) = i * ofx * cyc
-                            v3 = noise2(c(0))
+                            tex = noise2(c(0))
                             c(1) = j * ofy * cyc * 2
                             c(0) = i * ofx * cyc * 2
-                            v3 = v3 + noise2(c(0))
-                            v3 = 127 + (v3 * 127)
-                            If v3 > 255 Then v3 = 255 Else If v3 < 0 Then v3 = 0
-                            v1 = Int(v3)
-                            v2 = v3 - v1
-                            v3 = (saw2(v1 + 1) * v2) + (saw2(v1) * (1 - v2))
-                            v = v + v3
+                            tex = tex + noise2(c(0))
+                            tex = 127 + (tex * 127)
+                            If tex > 255 Then tex = 255 Else If tex < 0 Then tex = 0
+                            sawindex = Int(tex)
+                            sawfrac = tex - sawindex
+                            tex = (saw2(sawindex + 1) * sawfrac) + (saw2(sawindex) * (1 - sawfrac))
+                            texsum = texsum + tex
                         Next
-                        v = v * 0.5
-                        v3 = v / 255
+                        texsum = texsum * 0.5
+                        tex = texsum / 255
                         r = MainRbuffer2(i, j)
                         g = MainGBuffer2(i, j)
                         b = Mainbbuffer2(i, j)
-                        MainRbuffer2(i, j) = (r * (1 - v5)) + (v3 * r * v5)
-                        MainGBuffer2(i, j) = (g * (1 - v5)) + (v3 * g * v5)
-                        Mainbbuffer2(i, j) = (b * (1 - v5)) + (v3 * b * v5)
+                        MainRbuffer2(i, j) = (r * (1 - intensity)) + (tex * r * intensity)
+                        MainGBuffer2(i, j) = (g * (1 - intensity)) + (tex * g * intensity)
+                        Mainbbuffer2(i, j) = (b * (1 - intensity)) + (tex * b * intensity)
                     Next
                 Next
             End If
@@ -891,18 +891,18 @@ Public Class Form1
                     For i As Integer = fh - 1 - w To w Step -1
                         c(1) = i * ofy
                         c(0) = j * ofx
-                        v3 = noise2(c(0))
-                        v3 = 127 + (v3 * 127)
-                        v1 = Int(v3)
-                        v2 = v3 - v1
-                        v3 = (saw2(v1 + 1) * v2) + (saw2(v1) * (1 - v2))
-                        v3 = v3 / 255
+                        tex = noise2(c(0))
+                        tex = 127 + (tex * 127)
+                        sawindex = Int(tex)
+                        sawfrac = tex - sawindex
+                        tex = (saw2(sawindex + 1) * sawfrac) + (saw2(sawindex) * (1 - sawfrac))
+                        tex = tex / 255
                         r = MainRbuffer2(j, i)
                         g = MainGBuffer2(j, i)
                         b = Mainbbuffer2(j, i)
-                        MainRbuffer2(j, i) = (r * (1 - v5)) + (v3 * r * v5)
-                        MainGBuffer2(j, i) = (g * (1 - v5)) + (v3 * g * v5)
-                        Mainbbuffer2(j, i) = (b * (1 - v5)) + (v3 * b * v5)
+                        MainRbuffer2(j, i) = (r * (1 - intensity)) + (tex * r * intensity)
+                        MainGBuffer2(j, i) = (g * (1 - intensity)) + (tex * g * intensity)
+                        Mainbbuffer2(j, i) = (b * (1 - intensity)) + (tex * b * intensity)
                     Next
                 Next
             End If
@@ -916,20 +916,20 @@ Public Class Form1
                     For i As Integer = fh - 1 - w To w Step -1
                         c(1) = i * ofy
                         c(0) = j * ofx
-                        v3 = noise2(c(0))
-                        c(2) = (v3 * 15)
-                        v3 = noise3(c(0))
-                        v3 = 127 + (v3 * 127)
-                        v1 = Int(v3)
-                        v2 = v3 - v1
-                        v3 = (saw2(v1 + 1) * v2) + (saw2(v1) * (1 - v2))
-                        v3 = v3 / 255
+                        tex = noise2(c(0))
+                        c(2) = (tex * 15)
+                        tex = noise3(c(0))
+                        tex = 127 + (tex * 127)
+                        sawindex = Int(tex)
+                        sawfrac = tex - sawindex
+                        tex = (saw2(sawindex + 1) * sawfrac) + (saw2(sawindex) * (1 - sawfrac))
+                        tex = tex / 255
                         r = MainRbuffer2(j, i)
                         g = MainGBuffer2(j, i)
                         b = Mainbbuffer2(j, i)
-                        MainRbuffer2(j, i) = (r * (1 - v5)) + (v3 * r * v5)
-                        MainGBuffer2(j, i) = (g * (1 - v5)) + (v3 * g * v5)
-                        Mainbbuffer2(j, i) = (b * (1 - v5)) + (v3 * b * v5)
+                        MainRbuffer2(j, i) = (r * (1 - intensity)) + (tex * r * intensity)
+                        MainGBuffer2(j, i) = (g * (1 - intensity)) + (tex * g * intensity)
+                        Mainbbuffer2(j, i) = (b * (1 - intensity)) + (tex * b * intensity)
                     Next
                 Next
             End If
@@ -941,29 +941,29 @@ Public Class Form1
                 For j As Integer = fw - 1 To fw - framesize Step -1
                     w = w + 1
                     For i As Integer = fh - 1 - w To w Step -1
-                        v = 0
+                        texsum = 0
                         For cyc = 1 To 2
                             c(1) = i * ofy * cyc
                             c(0) = j * ofx * cyc
-                            v3 = noise2(c(0))
+                            tex = noise2(c(0))
                             c(1) = i * ofy * cyc * 2
                             c(0) = j * ofx * cyc * 2
-                            v3 = v3 + noise2(c(0))
-                            v3 = 127 + (v3 * 127)
-                            If v3 > 255 Then v3 = 255 Else If v3 < 0 Then v3 = 0
-                            v1 = Int(v3)
-                            v2 = v3 - v1
-                            v3 = (saw2(v1 + 1) * v2) + (saw2(v1) * (1 - v2))
-                            v = v + v3
+                            tex = tex + noise2(c(0))
+                            tex = 127 + (tex * 127)
+                            If tex > 255 Then tex = 255 Else If tex < 0 Then tex = 0
+                            sawindex = Int(tex)
+                            sawfrac = tex - sawindex
+                            tex = (saw2(sawindex + 1) * sawfrac) + (saw2(sawindex) * (1 - sawfrac))
+                            texsum = texsum + tex
                         Next
-                        v = v * 0.5
-                        v3 = v / 255
+                        texsum = texsum * 0.5
+                        tex = texsum / 255
                         r = MainRbuffer2(j, i)
                         g = MainGBuffer2(j, i)
                         b = Mainbbuffer2(j, i)
-                        MainRbuffer2(j, i) = r * (1 - v5) + (v3 * r * v5)
-                        MainGBuffer2(j, i) = g * (1 - v5) + (v3 * g * v5)
-                        Mainbbuffer2(j, i) = b * (1 - v5) + (v3 * b * v5)
+                        MainRbuffer2(j, i) = r * (1 - intensity) + (tex * r * intensity)
+                        MainGBuffer2(j, i) = g * (1 - intensity) + (tex * g * intensity)
+                        Mainbbuffer2(j, i) = b * (1 - intensity) + (tex * b * intensity)
                     Next
                 Next
             End If
