@@ -308,7 +308,7 @@ Public Class Form1
         Dim k, l, m, fh As Integer
         Dim c2r, c2g, c2b As Integer
         Dim mattecolor As Integer
-        Dim doft As Boolean
+        Dim dofoam As Boolean
         Dim dopaper As Boolean
         Dim r, g, b As Short
         Dim h As Integer
@@ -326,7 +326,7 @@ Public Class Form1
         c2r = Button4.BackColor.R
         c2g = Button4.BackColor.G
         c2b = Button4.BackColor.B
-        doft = CheckBox5.Checked
+        dofoam = CheckBox5.Checked
         foamcorer = Button2.BackColor.R
         foamcoreg = Button2.BackColor.G
         foamcoreb = Button2.BackColor.B
@@ -460,7 +460,7 @@ Public Class Form1
             End If
         Next
         ' get the foam core color in there
-        If doft = True Then
+        If dofoam = True Then
             ' This is a solid block starting h pixels before matte 2 begins. Matte 2 then covers
             ' its interior, leaving an h-wide strip. With frame 80, matte 1 80 and h = 3, the
             ' strip is columns and rows 157..159. If matte1size < h, the strip reaches outward
@@ -494,7 +494,7 @@ Public Class Form1
             End If
         Next
         ' get the foam core color in there
-        If doft = True Then
+        If dofoam = True Then
             ' Same idea: after the image copy below, only an h-wide strip just outside the image
             ' stays visible.
             For y As Integer = Math.Max(framesize + matte1size + (matte2size - h), 0) To (fh - 1 - Math.Max(framesize + matte1size + (matte2size - h), 0))
